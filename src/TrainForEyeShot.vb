@@ -248,7 +248,7 @@ Public Class TrainForEyeShot
         arrowX0 = MyBase.Panel1.Width / 2 - arrowbmp.Width / 2
         arrowY0 = MyBase.Panel1.Height / 2 - arrowbmp.Height
         x1 = arrowX0
-        gr.FillEllipse(New SolidBrush(System.Drawing.Color.Black), MyBase.Panel1.Width / 2 - 12.5, MyBase.Panel1.Height / 2 - 12.5, 25, 25)
+        gr.FillEllipse(New SolidBrush(System.Drawing.Color.Black), MyBase.Panel1.Width / 2F - 12.5F, MyBase.Panel1.Height / 2F - 12.5F, 25, 25)
         m_CurExpressNum = m_CurExpressNum + 1
         For i = 1 To m_CurExpressNum
             ' With ArrowNumStart = 1, pass i draws only ring i, so one call shows rings
@@ -341,7 +341,7 @@ Public Class TrainForEyeShot
     Private Sub DrawMiddle()
         Dim gr As Graphics = MyBase.Panel1.CreateGraphics()
         gr.Clear(MyBase.Panel1.BackColor)
-        gr.DrawEllipse(System.Drawing.Pens.Black, MyBase.Panel1.Width / 2 - 10, MyBase.Panel1.Height / 2 - 10, 20, 20)
+        gr.DrawEllipse(System.Drawing.Pens.Black, MyBase.Panel1.Width / 2F - 10, MyBase.Panel1.Height / 2F - 10, 20, 20)
         gr.Dispose()
     End Sub
     ''' <summary>

@@ -135,7 +135,7 @@ Module UserInfoModule
         Dim tmpString As String
         Dim tmpSourceFile As String
         ' CreateDirectory does nothing if the folder already exists.
-        Directory.CreateDirectory(Application.StartupPath + "\temp")
+        Directory.CreateDirectory(Application.StartupPath + "\temp\" + Left(valFile, InStrRev(valFile, "\")))
         tmpSourceFile = Application.StartupPath + "\temp\" + valFile
 
         Dim fin As New StreamReader(GetEmbeddedResource(valFile))

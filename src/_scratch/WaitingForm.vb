@@ -1,0 +1,4 @@
+' SCRATCH placeholder so the build runs; the owner replaces this file with the real class
+Public Class WaitingForm
+    Inherits Form
+End Class

@@ -1,0 +1,61 @@
+Public Class IndexTests
+
+    ''' <summary>Sub main's steps, then LogoForm: the index window comes up laid out, with its first section.</summary>
+    Private Shared Sub StartProgram()
+        If g_IndexForm IsNot Nothing Then Return
+        TestEnv.FreshDatabase()
+        Dim tForm As New LogoForm
+        tForm.Show()
+        Assert.True(TestEnv.WaitFor(Function() g_IndexForm IsNot Nothing AndAlso g_IndexForm.Visible AndAlso tForm.IsDisposed))
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsIndexWindowWithFirstSectionAndLayout()
+        TestEnv.Ui(Sub()
+                       StartProgram()
+                       Dim root = g_IndexForm.TreeView1.Nodes(0)
+                       Assert.Equal("创造人生奇迹", root.Text)
+                       Assert.Equal(3, root.Nodes.Count)
+                       Assert.EndsWith("temp\czqj\01.html", g_IndexForm.UCiexplorer1.AxWebBrowser1.LocationURL)
+                       Assert.NotNull(g_ReadMainForm)
+                       Assert.NotNull(g_MemoryMainForm)
+                       For Each c As Control In New Control() {g_IndexForm.PicBTread, g_IndexForm.PicBTmemory, g_IndexForm.PicBoard, g_IndexForm.PicBT1, g_IndexForm.PicBT7, g_IndexForm.PicBTmin, g_IndexForm.PicBTclose, g_IndexForm.TreeView1, g_IndexForm.UCiexplorer1, g_IndexForm.PicLogo, g_IndexForm.PicBTrelax}
+                           Assert.True(c.Visible And c.Enabled And c.Width > 0, c.Name)
+                       Next
+                       Assert.Equal(New Size(1024, 768), g_IndexForm.Size)
+                       Assert.Equal("背景音乐开关", g_IndexForm.MenuItem2.Text)
+                       Assert.True(g_IndexForm.MenuItem5.Visible And g_IndexForm.MenuItem5.Enabled)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LeftButtonAndTreeNodeOpenTheirPageUnderTemp()
+        TestEnv.Ui(Sub()
+                       StartProgram()
+                       TestEnv.Click(g_IndexForm.PicBT2)
+                       Assert.Equal(12, g_IndexForm.TreeView1.Nodes(0).Nodes.Count)
+                       g_IndexForm.TreeView1.SelectedNode = g_IndexForm.TreeView1.Nodes(0).Nodes(1)
+                       Dim page = Path.Combine(Application.StartupPath, "temp", "sdyl", "02.html")
+                       Assert.True(File.Exists(page))
+                       Assert.EndsWith("temp\sdyl\02.html", g_IndexForm.UCiexplorer1.AxWebBrowser1.LocationURL)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WebsiteMenuItemSendsItsAddressToANewWindow()
+        Dim out As New StringWriter
+        Dim old = Console.Out
+        Console.SetOut(out)
+        Try
+            TestEnv.Ui(Sub()
+                           StartProgram()
+                           g_IndexForm.MenuItem4.PerformClick()
+                           g_IndexForm.MenuItem1.PerformClick()
+                       End Sub)
+        Finally
+            Console.SetOut(old)
+        End Try
+        Assert.Contains(g_HttpWebSite & "/?soft target=_blank", out.ToString)
+        Assert.Contains(g_HttpWebSite & "/clientVisite/onlineTalkQQ1.html target=", out.ToString)
+    End Sub
+End Class
