@@ -335,7 +335,7 @@ Public Class AddArticleForm
           For Each allName In .FileNames
             ' These two steps strip the directory and the last four characters (the ".txt"
             ' extension) to form the article title.
-            fileName = allName.Remove(0, allName.LastIndexOf("\") + 1)         '获取文件名
+            fileName = allName.Remove(0, allName.LastIndexOfAny("\/") + 1)         '获取文件名
             fileName = Mid(fileName, 1, fileName.Length - 4)        '删除后缀 xxx.txt
             k += 1
             ' Without a byte order mark, the file is read in the system ANSI code page, the same

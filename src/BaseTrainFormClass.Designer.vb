@@ -154,7 +154,7 @@ Partial Public Class BaseTrainFormClass
         'Label1
         '
         Me.Label1.BackColor = System.Drawing.Color.White
-        Me.Label1.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Label1.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label1.ForeColor = System.Drawing.Color.Black
         Me.Label1.Location = New System.Drawing.Point(326, 281)
         Me.Label1.Name = "Label1"
@@ -810,11 +810,12 @@ Partial Public Class BaseTrainFormClass
     Protected m_CurrentSize As System.Drawing.Size
 
     ' CBfont 提供的字号；每种字号下 140x28 的标签能放下的字数和行数；每多一个字、一行增加的像素
-    Protected m_fontsize() As Integer = {10, 12, 14, 16, 18}
-    Protected m_maxwords() As Integer = {10, 8, 7, 6, 5}
+    ' （按 TextRenderer 实测：单字宽约为字号的 4/3 像素，标签两侧共留约 9 像素，行高为字高）
+    Protected m_fontsize() As Integer = {9, 10, 12, 14, 16}
+    Protected m_maxwords() As Integer = {10, 10, 8, 6, 6}
     Protected m_maxrows() As Integer = {1, 1, 1, 1, 1}
-    Protected m_deltawith() As Integer = {14, 16, 19, 22, 24}
-    Protected m_deltaheight() As Integer = {16, 19, 22, 25, 28}
+    Protected m_deltawith() As Integer = {12, 13, 16, 19, 21}
+    Protected m_deltaheight() As Integer = {15, 17, 19, 23, 26}
 
     ' 各课程练习的介绍页面
     Protected m_FocusMoveMht() As String = {"jdyd\01.html", "jdyd\02.html", "jdyd\03.html", "jdyd\04.html"}

@@ -13,6 +13,7 @@ Partial Public Class TrainBrief
         ' Both limits equal the size at load, so the window cannot be resized.
         Me.MaximumSize = Me.Size
         Me.MinimumSize = Me.Size
+        TBinfo.Text = New DataOperator().GetHelpinfo(g_CurrentTrainName).Rows(0)("Content")
     End Sub
 
     Private Sub TrainBrief_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

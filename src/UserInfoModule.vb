@@ -32,7 +32,7 @@ Module UserInfoModule
     Public ArrowNumStart As Integer
 
     Public Const g_WHOLEFEELING As String = "速读实战"
-    Public WholeFeelingClass As String()
+    Public WholeFeelingClass As String() = {"整体感知", "感知提速", "实战提速", "实战冲刺"}
 
     Public Const g_READTRAIN As String = "阅读训练"
     Public Const g_READTEST As String = "水平测试"

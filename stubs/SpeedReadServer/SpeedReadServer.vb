@@ -50,6 +50,7 @@ Module SpeedReadServer
                                          w.WriteStartElement("soap", "Fault", m_SoapNS)
                                          w.WriteElementString("faultcode", "soap:Server")
                                          w.WriteElementString("faultstring", ex.Message)
+                                         w.WriteElementString("detail", "")
                                      End Sub)
             End Try
             ctx.Response.ContentType = "text/xml; charset=utf-8"
@@ -161,14 +162,17 @@ Module SpeedReadServer
         AddTable(ds, "Question", "ArticleID#,Question,Option1,Option2,Option3,Option4,QuestionType#")
         AddTable(ds, "SelfArticle", "UserID,Title,Content")
         If File.Exists(m_DataFile) Then ds.ReadXml(m_DataFile)
+        For Each r As DataRow In ds.Tables("Account").Select("IsPaid IS NULL")
+            r("IsPaid") = 0
+        Next
         Return ds
     End Function
 
-    ''' <summary>列名以#结尾的是整数列，默认值为0</summary>
+    ''' <summary>列名以#结尾的是整数列</summary>
     Private Sub AddTable(ByVal ds As DataSet, ByVal name As String, ByVal columns As String)
         Dim t As DataTable = ds.Tables.Add(name)
         For Each c As String In columns.Split(","c)
-            If c.EndsWith("#") Then t.Columns.Add(c.TrimEnd("#"c), GetType(Integer)).DefaultValue = 0 Else t.Columns.Add(c)
+            If c.EndsWith("#") Then t.Columns.Add(c.TrimEnd("#"c), GetType(Integer)) Else t.Columns.Add(c)
         Next
     End Sub
 

@@ -1,0 +1,6 @@
+''' <summary>
+''' 查看测试文章原文
+''' </summary>
+Public Class PopupArticle
+
+End Class

@@ -1,4 +1,0 @@
-' SCRATCH placeholder so the build runs; the owner replaces this file with the real class
-Public Class DownLoadForm
-    Inherits Form
-End Class
