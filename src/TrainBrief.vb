@@ -9,11 +9,16 @@ Partial Public Class TrainBrief
 
     End Sub
 
+    ' 显示前读出当前模块的训练介绍；没有介绍时异常交给调用者提示
+    Public Shadows Function ShowDialog(ByVal owner As IWin32Window) As DialogResult
+        TBinfo.Text = New DataOperator().GetHelpinfo(g_CurrentTrainName).Rows(0)("Content")
+        Return MyBase.ShowDialog(owner)
+    End Function
+
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Both limits equal the size at load, so the window cannot be resized.
         Me.MaximumSize = Me.Size
         Me.MinimumSize = Me.Size
-        TBinfo.Text = New DataOperator().GetHelpinfo(g_CurrentTrainName).Rows(0)("Content")
     End Sub
 
     Private Sub TrainBrief_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

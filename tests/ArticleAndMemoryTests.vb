@@ -60,6 +60,10 @@ Public Class ArticleAndMemoryTests
                        Assert.Equal(New String() {"name_1", "name_2", "name_3"}, rows.Cast(Of DataRow).Select(Function(r) CStr(r("Title"))).ToArray)
                        Assert.Equal(50, CStr(rows(2)("Content")).Length)
                        Assert.Equal("自选文章：3篇", fm.GBlist.Text)
+                       '拆分对话框与文件对话框用后未释放：先释放，免得退出时的终结器在已关闭的窗体上布局
+                       For Each o As Form In fm.OwnedForms
+                           o.Dispose()
+                       Next
                        fm.Close()
                    End Sub)
     End Sub

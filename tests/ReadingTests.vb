@@ -21,6 +21,11 @@ Public Class ReadingTests
         Return owner.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
     End Function
 
+    ''' <summary>A control the base training form keeps Protected.</summary>
+    Private Shared Function Ctl(ByVal frm As Form, ByVal name As String) As Control
+        Return GetType(BaseTrainFormClass).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
+    End Function
+
     ''' <summary>Sub main's steps and LogoForm, which make the index, reading and memory windows the training screens use.</summary>
     Private Shared Sub StartProgram()
         If g_IndexForm IsNot Nothing Then Return
@@ -55,12 +60,12 @@ Public Class ReadingTests
                        ' The cycle is cut to two flashes, so the run ends at the end of the first article.
                        GetField(frm, GetType(TrainForWholeFeeling), "m_TotalFlashTimes").SetValue(frm, 2)
                        Dim indexpo = GetField(frm, GetType(BaseTrainFormClass), "m_IndexPo")
-                       TestEnv.Click(frm.Controls.Find("PicBTstart", True)(0))
+                       TestEnv.Click(Ctl(frm, "PicBTstart"))
                        Assert.Equal(text, frm.RTBwords.Text)
                        Assert.True(TestEnv.WaitFor(Function() indexpo.GetValue(frm) > 0))
                        Assert.Equal(10, indexpo.GetValue(frm))
                        frm.RTBwords.Select(9, 1)
-                       Assert.Equal(frm.Controls.Find("LBfore", True)(0).BackColor.ToArgb, frm.RTBwords.SelectionColor.ToArgb)
+                       Assert.Equal(Ctl(frm, "LBfore").BackColor.ToArgb, frm.RTBwords.SelectionColor.ToArgb)
                        frm.RTBwords.Select(10, 1)
                        Assert.Equal(frm.RTBwords.ForeColor.ToArgb, frm.RTBwords.SelectionColor.ToArgb)
                        Assert.True(TestEnv.WaitFor(Function() Not frm.skiptimer.Enabled And Not frm.stoptimer.Enabled))
@@ -83,17 +88,18 @@ Public Class ReadingTests
                        AddHandler t.Tick, Sub()
                                               For Each f As Form In New ArrayList(Application.OpenForms)
                                                   If TypeOf f Is TestQuestion Then
-                                                      seen = frm.PicBTquestion.Enabled And indexpo.GetValue(frm) = text.Length
+                                                      seen = indexpo.GetValue(frm) = text.Length
                                                       f.Close()
                                                   End If
                                               Next
                                           End Sub
                        t.Start()
-                       TestEnv.Click(frm.Controls.Find("PicBTstart", True)(0))
+                       TestEnv.Click(Ctl(frm, "PicBTstart"))
                        Assert.True(frm.LBnextpage.Visible)
                        Assert.False(frm.PicBTquestion.Enabled)
                        Assert.True(TestEnv.WaitFor(Function() seen))
                        t.Dispose()
+                       Assert.True(frm.PicBTquestion.Enabled)
                        Assert.Equal("1,0", New DataOperator().GetTrainDetail()("ReadTestCount"))
                        frm.Dispose()
                    End Sub)
