@@ -9,6 +9,8 @@ Partial Public Class BaseTrainFormClass
         '该调用是 Windows 窗体设计器所必需的。
         InitializeComponent()
 
+        ' 开始按钮的初始状态（水平测试在载入时改为"开始测试"）
+        m_ButtonText = "开始训练"
     End Sub
 
     '窗体重写 Dispose，以清理组件列表。

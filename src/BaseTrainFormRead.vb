@@ -17,7 +17,6 @@ Public Class BaseTrainFormRead
 
         '该调用是 Windows 窗体设计器所必需的。
         InitializeComponent()
-
     End Sub
 
     ''' <summary>

@@ -17,7 +17,7 @@ Public Class ReadingTests
         Return DataProtection.DataEncryptor(v.ToString)
     End Function
 
-    Private Shared Function GetField(ByVal obj As Object, ByVal owner As Type, ByVal name As String) As FieldInfo
+    Private Shared Function GetField(ByVal owner As Type, ByVal name As String) As FieldInfo
         Return owner.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
     End Function
 
@@ -58,8 +58,8 @@ Public Class ReadingTests
                        Dim frm As New TrainForWholeFeeling
                        frm.Show()
                        ' The cycle is cut to two flashes, so the run ends at the end of the first article.
-                       GetField(frm, GetType(TrainForWholeFeeling), "m_TotalFlashTimes").SetValue(frm, 2)
-                       Dim indexpo = GetField(frm, GetType(BaseTrainFormClass), "m_IndexPo")
+                       GetField(GetType(TrainForWholeFeeling), "m_TotalFlashTimes").SetValue(frm, 2)
+                       Dim indexpo = GetField(GetType(BaseTrainFormClass), "m_IndexPo")
                        TestEnv.Click(Ctl(frm, "PicBTstart"))
                        Assert.Equal(text, frm.RTBwords.Text)
                        Assert.True(TestEnv.WaitFor(Function() indexpo.GetValue(frm) > 0))
@@ -82,7 +82,7 @@ Public Class ReadingTests
                        g_CurrentTrainName = g_READTEST
                        Dim frm As New TrainForTest
                        frm.Show()
-                       Dim indexpo = GetField(frm, GetType(BaseTrainFormClass), "m_IndexPo")
+                       Dim indexpo = GetField(GetType(BaseTrainFormClass), "m_IndexPo")
                        Dim seen As Boolean = False
                        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
                        AddHandler t.Tick, Sub()
