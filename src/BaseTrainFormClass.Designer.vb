@@ -195,7 +195,7 @@ Partial Public Class BaseTrainFormClass
         Me.LBtitle.Name = "LBtitle"
         Me.LBtitle.Size = New System.Drawing.Size(366, 19)
         Me.LBtitle.TabIndex = 3
-        Me.LBtitle.Text = "精英特速读记忆训练课堂"
+        Me.LBtitle.Text = "速读记忆训练课堂"
         '
         'PicBTstart
         '
@@ -615,7 +615,7 @@ Partial Public Class BaseTrainFormClass
         'MenuItem4
         '
         Me.MenuItem4.Index = 7
-        Me.MenuItem4.Text = "访问精英特网站"
+        Me.MenuItem4.Text = "访问网站"
         '
         'MenuItem28
         '
@@ -700,7 +700,7 @@ Partial Public Class BaseTrainFormClass
         Me.MinimumSize = New System.Drawing.Size(800, 600)
         Me.Name = "BaseTrainFormClass"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "精英特速读记忆训练系统"
+        Me.Text = "速读记忆训练系统"
         '
         '事件处理
         '

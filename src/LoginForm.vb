@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class LoginForm
 
     ''' <summary>
-    ''' 点击“免费注册”后为True，IndexForm据此打开精英特网站
+    ''' 点击“免费注册”后为True，IndexForm据此打开网站
     ''' </summary>
     Public IsOpenJintWeb As Boolean = False
 
@@ -77,7 +77,7 @@ Partial Public Class LoginForm
         End If
     End Sub
 
-    '免费注册：关闭窗口后由IndexForm打开精英特网站
+    '免费注册：关闭窗口后由IndexForm打开网站
     Private Sub BTregister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTregister.Click
         IsOpenJintWeb = True
         Me.Close()

@@ -242,7 +242,7 @@ Partial Public Class ReadMainForm
         'MenuItem4
         '
         Me.MenuItem4.Index = 6
-        Me.MenuItem4.Text = "访问精英特网站"
+        Me.MenuItem4.Text = "访问网站"
         '
         'MenuItem20
         '
@@ -316,7 +316,7 @@ Partial Public Class ReadMainForm
         Me.MinimumSize = New System.Drawing.Size(800, 600)
         Me.Name = "ReadMainForm"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "精英特速读记忆训练系统－速读训练"
+        Me.Text = "速读记忆训练系统－速读训练"
         Me.ResumeLayout(False)
 
     End Sub

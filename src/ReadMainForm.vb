@@ -69,7 +69,7 @@ Partial Public Class ReadMainForm
 
         UCiexplorer1.UCieNavigateTo("sdzjm\index.html")
 
-        ToolTip1.SetToolTip(Me.PicLogo, "嘿！您好，我是精英特速读记忆精灵！" & vbCrLf & vbCrLf & "欢迎您进入精英特速读记忆训练课堂！" & vbCrLf & vbCrLf & "提示：点击我可以做一些高级操作哦！")
+        ToolTip1.SetToolTip(Me.PicLogo, "嘿！您好，我是速读记忆精灵！" & vbCrLf & vbCrLf & "欢迎您进入速读记忆训练课堂！" & vbCrLf & vbCrLf & "提示：点击我可以做一些高级操作哦！")
 
     End Sub
 
@@ -85,7 +85,7 @@ Partial Public Class ReadMainForm
     Private Sub Piclogo_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLogo.MouseEnter
         PlaySoundFile("notify.wav")
         PicLogo.Image = New System.Drawing.Bitmap(GetEmbeddedResource("小海豚.gif"))
-        ToolTip1.SetToolTip(Me.PicLogo, "嘿！您好，我是精英特速读记忆精灵！" & vbCrLf & vbCrLf & "欢迎您进入精英特速读记忆训练课堂！" & vbCrLf & vbCrLf & "提示：点击我可以做一些高级操作哦！")
+        ToolTip1.SetToolTip(Me.PicLogo, "嘿！您好，我是速读记忆精灵！" & vbCrLf & vbCrLf & "欢迎您进入速读记忆训练课堂！" & vbCrLf & vbCrLf & "提示：点击我可以做一些高级操作哦！")
     End Sub
 
     Private Sub Piclogo_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLogo.MouseLeave
@@ -241,7 +241,7 @@ Partial Public Class ReadMainForm
         fm.ShowDialog(g_IndexForm)
     End Sub
 
-    '访问精英特网站
+    '访问网站
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         OpenJintWeb()
         Me.MinimumSize = New System.Drawing.Size(0, 0)

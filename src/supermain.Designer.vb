@@ -112,7 +112,7 @@ Partial Public Class supermain
         Me.MinimumSize = New System.Drawing.Size(800, 600)
         Me.Name = "supermain"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "精英特速读记忆训练系统－超级记忆训练"
+        Me.Text = "速读记忆训练系统－超级记忆训练"
         Me.Panel1.ResumeLayout(False)
         Me.ResumeLayout(False)
 
