@@ -5,14 +5,6 @@
 Public Class AccountTests
     ' The test project also sees the framework's System.Data.OleDb, so the stand-in's command is
     ' reached through g_Conn's assembly.
-    Private Shared Function Sql(ByVal text As String, ByVal ParamArray values() As Object) As Object
-        Dim cmd As Object = Activator.CreateInstance(g_Conn.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"), text, g_Conn)
-        For Each v In values
-            cmd.Parameters.Add("?", v)
-        Next
-        Return cmd.ExecuteScalar()
-    End Function
-
     ''' <summary>Runs the action with NetForm answered by its OK button; returns the message box texts.</summary>
     Private Shared Function Drive(ByVal action As Action) As List(Of String)
         Return TestEnv.CaptureMessages(Sub()
@@ -75,7 +67,7 @@ Public Class AccountTests
                        Assert.Equal({"paid1", "pw", "paid1"}, {g_UserID, g_UserPwd, g_UserName})
                        Assert.Equal(7, g_CurrentLevel.level)
                        Assert.Equal(g_SpeedLevelTabel.Select("LevelID=7")(0)("Speed"), g_CurrentLevel.speed)
-                       Assert.Equal(3L, CLng(Sql("select count(*) from Article where UserID=?", "paid1")))
+                       Assert.Equal(3L, CLng(TestEnv.Sql("select count(*) from Article where UserID=?", "paid1")))
                    End Sub)
     End Sub
 
@@ -83,14 +75,14 @@ Public Class AccountTests
     Public Sub UnpaidAccountCheckLeavesNoLocalRows()
         NewAccount("free1", 0, 1)
         TestEnv.Ui(Sub()
-                       Sql("INSERT INTO UserInfo(UserID,UserPWD) values(?,?)", "free1", DataProtection.DataEncryptor("pw"))
-                       Sql("INSERT INTO Article(UserID,ID,Category,Content) values(?,1,'短篇类','x')", "free1")
+                       TestEnv.Sql("INSERT INTO UserInfo(UserID,UserPWD) values(?,?)", "free1", DataProtection.DataEncryptor("pw"))
+                       TestEnv.Sql("INSERT INTO Article(UserID,ID,Category,Content) values(?,1,'短篇类','x')", "free1")
                    End Sub)
         Dim msgs = Drive(Sub() OpenLogin("free1", "pw", "BTcheck").Close())
         Assert.Contains("还未付费", Assert.Single(msgs))
         TestEnv.Ui(Sub()
                        For Each t In {"UserInfo", "Article", "SpeedLevel", "TrainDetail"}
-                           Assert.Equal(0L, CLng(Sql("select count(*) from " & t & " where UserID=?", "free1")))
+                           Assert.Equal(0L, CLng(TestEnv.Sql("select count(*) from " & t & " where UserID=?", "free1")))
                        Next
                    End Sub)
     End Sub
@@ -98,7 +90,7 @@ Public Class AccountTests
     <Fact>
     Public Sub WrongPasswordIsRefusedAtLogin()
         NewAccount("paid2", 1, 1)
-        TestEnv.Ui(Sub() Sql("INSERT INTO UserInfo(UserID,UserPWD) values(?,?)", "paid2", DataProtection.DataEncryptor("pw")))
+        TestEnv.Ui(Sub() TestEnv.Sql("INSERT INTO UserInfo(UserID,UserPWD) values(?,?)", "paid2", DataProtection.DataEncryptor("pw")))
         Dim frm As LoginForm = Nothing
         Dim msgs = Drive(Sub() frm = OpenLogin("paid2", "bad", "BTlogin"))
         Assert.Contains("核对帐号", Assert.Single(msgs))
@@ -129,8 +121,8 @@ Public Class AccountTests
         Dim hub As ReadMainForm = Nothing
         TestEnv.Ui(Sub()
                        AddArticles(20)
-                       Sql("update Article set UsedTimes=1 where UserID=?", userid)
-                       Sql("update TrainDetail set FocusMoveCount='1,1,1,1',EyeShotCount='1,1,1,1',WholeFeelCount='1,1' where UserID=?", userid)
+                       TestEnv.Sql("update Article set UsedTimes=1 where UserID=?", userid)
+                       TestEnv.Sql("update TrainDetail set FocusMoveCount='1,1,1,1',EyeShotCount='1,1,1,1',WholeFeelCount='1,1' where UserID=?", userid)
                        Dim dop As New DataOperator
                        For i = 1 To tests
                            dop.SaveTestResult(g_READTEST, 80)
@@ -143,7 +135,7 @@ Public Class AccountTests
 
     Private Shared Function ArticleIDs(ByVal userid As String) As String
         Dim ids As String = ""
-        TestEnv.Ui(Sub() ids = Sql("select group_concat(ID) from (select ID from Article where UserID=? order by ID)", userid).ToString)
+        TestEnv.Ui(Sub() ids = TestEnv.Sql("select group_concat(ID) from (select ID from Article where UserID=? order by ID)", userid).ToString)
         Return ids
     End Function
 
@@ -156,8 +148,8 @@ Public Class AccountTests
         TestEnv.Ui(Sub()
                        Assert.Equal(6, g_CurrentLevel.level)
                        Assert.Contains("第6级", hub.LBstatus.Text)
-                       Assert.Equal(0L, CLng(Sql("select count(*) from TestResult where UserID=?", "up1")))
-                       Assert.Equal(1L, CLng(Sql("select count(*) from TrainDetail where UserID=? and FocusMoveCount is null", "up1")))
+                       Assert.Equal(0L, CLng(TestEnv.Sql("select count(*) from TestResult where UserID=?", "up1")))
+                       Assert.Equal(1L, CLng(TestEnv.Sql("select count(*) from TrainDetail where UserID=? and FocusMoveCount is null", "up1")))
                        hub.Close()
                    End Sub)
         Assert.Equal(5, ServerData.Rows("TestResult").Rows.Count)
@@ -172,7 +164,7 @@ Public Class AccountTests
         Assert.Equal("11,12,13", ArticleIDs("up2"))
         TestEnv.Ui(Sub()
                        Assert.Equal(5, g_CurrentLevel.level)
-                       Assert.Equal(3L, CLng(Sql("select count(*) from TestResult where UserID=?", "up2")))
+                       Assert.Equal(3L, CLng(TestEnv.Sql("select count(*) from TestResult where UserID=?", "up2")))
                        hub.Close()
                    End Sub)
         Assert.Equal(0, ServerData.Rows("TestResult").Rows.Count)
@@ -183,11 +175,7 @@ Public Class AccountTests
         NewAccount("course1", 1, 5)
         Drive(Sub() OpenLogin("course1", "pw", "BTcheck", "BTlogin"))
         Dim msgs = Drive(Sub()
-                             If g_IndexForm Is Nothing Then
-                                 Dim tForm As New LogoForm
-                                 tForm.Show()
-                                 Assert.True(TestEnv.WaitFor(Function() g_IndexForm IsNot Nothing AndAlso tForm.IsDisposed))
-                             End If
+                             TestEnv.StartProgram()
                              g_ReadMainForm.Show()
                              TestEnv.Click(g_ReadMainForm.PicBTfocus)
                          End Sub)

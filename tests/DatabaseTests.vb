@@ -5,19 +5,11 @@
 Public Class DatabaseTests
     ' The test project also sees the framework's System.Data.OleDb, so the stand-in's command is
     ' reached through g_Conn's assembly.
-    Private Shared Function Sql(ByVal text As String, ByVal ParamArray values() As Object) As Object
-        Dim cmd As Object = Activator.CreateInstance(g_Conn.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"), text, g_Conn)
-        For Each v In values
-            cmd.Parameters.Add("?", v)
-        Next
-        Return cmd.ExecuteScalar()
-    End Function
-
     Private Shared Sub NewUser(ByVal userid As String)
         TestEnv.FreshDatabase()
         g_UserID = userid
-        Sql("INSERT INTO UserInfo(UserID,UserPWD,UserNameCN,UserEmail,UserC,ClassName) values(?,'p','n','e','c','k')", userid)
-        Sql("INSERT INTO TrainDetail(UserID) values(@userid)", userid)
+        TestEnv.Sql("INSERT INTO UserInfo(UserID,UserPWD,UserNameCN,UserEmail,UserC,ClassName) values(?,'p','n','e','c','k')", userid)
+        TestEnv.Sql("INSERT INTO TrainDetail(UserID) values(@userid)", userid)
     End Sub
 
     <Fact>
@@ -79,8 +71,8 @@ Public Class DatabaseTests
                        Dim dop As New DataOperator
                        dop.SaveTestResult(g_READTEST, 80)
                        dop.SaveTestResult(g_READTEST, 92.5)
-                       Sql("INSERT INTO TestResult(UserID,TestModule,TestScore,TestDate) values(?,?,50,?)", "u4", g_READTEST, New DateTime(2020, 1, 1))
-                       Sql("INSERT INTO TestResult(UserID,TestModule,TestScore,TestDate) values('other','x',1,Now())")
+                       TestEnv.Sql("INSERT INTO TestResult(UserID,TestModule,TestScore,TestDate) values(?,?,50,?)", "u4", g_READTEST, New DateTime(2020, 1, 1))
+                       TestEnv.Sql("INSERT INTO TestResult(UserID,TestModule,TestScore,TestDate) values('other','x',1,Now())")
                        Assert.Equal(3, dop.GetValidTestNum())
                        Dim dt As DataTable = dop.GetTestResult()
                        Assert.Equal(New Object() {50.0F, 80.0F, 92.5F}, {dt.Rows(0)("TestScore"), dt.Rows(1)("TestScore"), dt.Rows(2)("TestScore")})
@@ -92,8 +84,8 @@ Public Class DatabaseTests
     Public Sub ArticlesLeftUnusedNeedNoPrompt()
         TestEnv.Ui(Sub()
                        NewUser("u5")
-                       Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,1,'阅读类','a',1)", "u5")
-                       Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,2,'阅读类','b',0)", "u5")
+                       TestEnv.Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,1,'阅读类','a',1)", "u5")
+                       TestEnv.Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,2,'阅读类','b',0)", "u5")
                        Assert.Equal(1, New DataOperator().CheckArticleUesedTimes("阅读类"))
                    End Sub)
     End Sub
@@ -114,9 +106,9 @@ Public Class DatabaseTests
     Public Sub ServerDataReplacesUsedArticlesInASecondConnection()
         TestEnv.Ui(Sub()
                        NewUser("u7")
-                       Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,1,'测试类','a',1)", "u7")
-                       Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,2,'阅读类','b',0)", "u7")
-                       Sql("Update UserInfo set BestScoreOfTable=9")
+                       TestEnv.Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,1,'测试类','a',1)", "u7")
+                       TestEnv.Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,2,'阅读类','b',0)", "u7")
+                       TestEnv.Sql("Update UserInfo set BestScoreOfTable=9")
                        Dim dop As New DataOperator
                        dop.SaveTestResult(g_READTEST, 80)
                        Dim ds As New DataSet
@@ -130,13 +122,13 @@ Public Class DatabaseTests
                        Next
                        q.Rows.Add(3, "问", "甲", "乙", "丙", "丁", 1)
                        Assert.True(dop.UpdateClientDataByServerData(ds, 5, False, "班级"))
-                       Assert.Equal(DataProtection.DataEncryptor("5"), Sql("select [Level] from SpeedLevel where UserID=?", "u7"))
-                       Assert.Equal(2L, Sql("select count(*) from Article where UserID=? and ID in (2,3)", "u7"))
-                       Assert.Equal(2L, Sql("select count(*) from Article"))
+                       Assert.Equal(DataProtection.DataEncryptor("5"), TestEnv.Sql("select [Level] from SpeedLevel where UserID=?", "u7"))
+                       Assert.Equal(2L, TestEnv.Sql("select count(*) from Article where UserID=? and ID in (2,3)", "u7"))
+                       Assert.Equal(2L, TestEnv.Sql("select count(*) from Article"))
                        Assert.Equal(0, dop.GetValidTestNum())
-                       Assert.Equal("问", DataProtection.DataDecryptor(Sql("select Question from Questions where ArticleID=3")))
+                       Assert.Equal("问", DataProtection.DataDecryptor(TestEnv.Sql("select Question from Questions where ArticleID=3")))
                        Assert.Equal(0.0F, dop.GetBestScoreOfTable())
-                       Assert.Equal("班级", Sql("select ClassName from UserInfo"))
+                       Assert.Equal("班级", TestEnv.Sql("select ClassName from UserInfo"))
                    End Sub)
     End Sub
 End Class

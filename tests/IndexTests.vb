@@ -1,18 +1,9 @@
 Public Class IndexTests
 
-    ''' <summary>Sub main's steps, then LogoForm: the index window comes up laid out, with its first section.</summary>
-    Private Shared Sub StartProgram()
-        If g_IndexForm IsNot Nothing Then Return
-        TestEnv.FreshDatabase()
-        Dim tForm As New LogoForm
-        tForm.Show()
-        Assert.True(TestEnv.WaitFor(Function() g_IndexForm IsNot Nothing AndAlso g_IndexForm.Visible AndAlso tForm.IsDisposed))
-    End Sub
-
     <Fact>
     Public Sub StartShowsIndexWindowWithFirstSectionAndLayout()
         TestEnv.Ui(Sub()
-                       StartProgram()
+                       TestEnv.StartProgram()
                        Dim root = g_IndexForm.TreeView1.Nodes(0)
                        Assert.Equal("创造人生奇迹", root.Text)
                        Assert.Equal(3, root.Nodes.Count)
@@ -31,7 +22,7 @@ Public Class IndexTests
     <Fact>
     Public Sub LeftButtonAndTreeNodeOpenTheirPageUnderTemp()
         TestEnv.Ui(Sub()
-                       StartProgram()
+                       TestEnv.StartProgram()
                        TestEnv.Click(g_IndexForm.PicBT2)
                        Assert.Equal(12, g_IndexForm.TreeView1.Nodes(0).Nodes.Count)
                        g_IndexForm.TreeView1.SelectedNode = g_IndexForm.TreeView1.Nodes(0).Nodes(1)
@@ -48,7 +39,7 @@ Public Class IndexTests
         Console.SetOut(out)
         Try
             TestEnv.Ui(Sub()
-                           StartProgram()
+                           TestEnv.StartProgram()
                            g_IndexForm.MenuItem4.PerformClick()
                            g_IndexForm.MenuItem1.PerformClick()
                        End Sub)

@@ -5,14 +5,6 @@ Imports System.Reflection
 ''' TestQuestion, ViewScore) on rows written as login and the server download leave them.
 ''' </summary>
 Public Class ReadingTests
-    Private Shared Function Sql(ByVal text As String, ByVal ParamArray values() As Object) As Object
-        Dim cmd As Object = Activator.CreateInstance(g_Conn.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"), text, g_Conn)
-        For Each v In values
-            cmd.Parameters.Add("?", v)
-        Next
-        Return cmd.ExecuteScalar()
-    End Function
-
     Private Shared Function Enc(ByVal v As Object) As String
         Return DataProtection.DataEncryptor(v.ToString)
     End Function
@@ -26,33 +18,24 @@ Public Class ReadingTests
         Return GetType(BaseTrainFormClass).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
     End Function
 
-    ''' <summary>Sub main's steps and LogoForm, which make the index, reading and memory windows the training screens use.</summary>
-    Private Shared Sub StartProgram()
-        If g_IndexForm IsNot Nothing Then Return
-        TestEnv.FreshDatabase()
-        Dim tForm As New LogoForm
-        tForm.Show()
-        Assert.True(TestEnv.WaitFor(Function() g_IndexForm IsNot Nothing AndAlso tForm.IsDisposed))
-    End Sub
-
     ''' <summary>A user at level 10 (10 words a row, one row) with one article, logged in; returns the article text.</summary>
     Private Shared Function NewUser(ByVal userid As String, ByVal category As String) As String
         TestEnv.FreshDatabase()
         g_UserID = userid
-        Sql("INSERT INTO UserInfo(UserID,UserPWD,UserNameCN,UserEmail,UserC,ClassName) values(?,'p','n','e','c','k')", userid)
-        Sql("INSERT INTO TrainDetail(UserID) values(?)", userid)
+        TestEnv.Sql("INSERT INTO UserInfo(UserID,UserPWD,UserNameCN,UserEmail,UserC,ClassName) values(?,'p','n','e','c','k')", userid)
+        TestEnv.Sql("INSERT INTO TrainDetail(UserID) values(?)", userid)
         Dim lv As DataRow = g_SpeedLevelTabel.Select("LevelID=10")(0)
-        Sql("INSERT INTO SpeedLevel(UserID,[Level],EyeStop,EyeJump,RowsNum,WordsNum,Speed) values(?,?,?,?,?,?,?)", userid, Enc(10), Enc(lv("EyeStop")), Enc(lv("EyeJump")), Enc(lv("RowsNum")), Enc(lv("WordsNum")), Enc(lv("Speed")))
+        TestEnv.Sql("INSERT INTO SpeedLevel(UserID,[Level],EyeStop,EyeJump,RowsNum,WordsNum,Speed) values(?,?,?,?,?,?,?)", userid, Enc(10), Enc(lv("EyeStop")), Enc(lv("EyeJump")), Enc(lv("RowsNum")), Enc(lv("WordsNum")), Enc(lv("Speed")))
         Call New DataOperator().SetSpeedLevel()
         Dim text As String = "一二三四五六七八九十甲乙丙丁戊己庚辛壬癸子丑寅卯辰"
-        Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,5,?,?,0)", userid, category, Enc(text))
+        TestEnv.Sql("INSERT INTO Article(UserID,ID,Category,Content,UsedTimes) values(?,5,?,?,0)", userid, category, Enc(text))
         Return text
     End Function
 
     <Fact>
     Public Sub WholeReadingMarksWordsAndCountsTheRun()
         TestEnv.Ui(Sub()
-                       StartProgram()
+                       TestEnv.StartProgram()
                        Dim text = NewUser("r1", "阅读类")
                        g_CurrentTrainName = g_WHOLEFEELING
                        Dim frm As New TrainForWholeFeeling
@@ -77,7 +60,7 @@ Public Class ReadingTests
     <Fact>
     Public Sub TestReadingReachesTheEndAndOpensTheQuestions()
         TestEnv.Ui(Sub()
-                       StartProgram()
+                       TestEnv.StartProgram()
                        Dim text = NewUser("r2", "测试类")
                        g_CurrentTrainName = g_READTEST
                        Dim frm As New TrainForTest
@@ -109,7 +92,7 @@ Public Class ReadingTests
     Private Shared Function NewQuestions(ByVal userid As String) As TestQuestion
         NewUser(userid, "测试类")
         For Each qtype In New Integer() {1, 1, 2, 2}
-            Sql("INSERT INTO Questions(UserID,ArticleID,Category,Question,Option1,Option2,Option3,Option4,QuestionType) values(?,5,'测试类',?,?,?,?,?,?)", userid, Enc("题"), Enc("对"), Enc("错一"), Enc("错二"), Enc("错三"), qtype)
+            TestEnv.Sql("INSERT INTO Questions(UserID,ArticleID,Category,Question,Option1,Option2,Option3,Option4,QuestionType) values(?,5,'测试类',?,?,?,?,?,?)", userid, Enc("题"), Enc("对"), Enc("错一"), Enc("错二"), Enc("错三"), qtype)
         Next
         g_ArticleID = 5
         Return New TestQuestion

@@ -90,4 +90,21 @@ Public Module TestEnv
            End Sub)
         Return texts
     End Function
+    ''' <summary>Sub main's steps (the database, when not open yet), then LogoForm, which makes and shows the index window.</summary>
+    Public Sub StartProgram()
+        If g_IndexForm IsNot Nothing Then Return
+        If g_Conn.State <> ConnectionState.Open Then FreshDatabase()
+        Dim tForm As New LogoForm
+        tForm.Show()
+        Assert.True(WaitFor(Function() g_IndexForm IsNot Nothing AndAlso g_IndexForm.Visible AndAlso tForm.IsDisposed))
+    End Sub
+
+    ''' <summary>Runs SQL on g_Conn with the values bound by position (through Training's own OleDb stand-in).</summary>
+    Public Function Sql(ByVal text As String, ByVal ParamArray values() As Object) As Object
+        Dim cmd As Object = Activator.CreateInstance(g_Conn.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"), text, g_Conn)
+        For Each v In values
+            cmd.Parameters.Add("?", v)
+        Next
+        Return cmd.ExecuteScalar()
+    End Function
 End Module

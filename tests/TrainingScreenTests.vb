@@ -7,31 +7,18 @@ Imports System.Reflection
 ''' and the help window.
 ''' </summary>
 Public Class TrainingScreenTests
-    Private Shared Function Sql(ByVal text As String, ByVal ParamArray values() As Object) As Object
-        Dim cmd As Object = Activator.CreateInstance(g_Conn.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"), text, g_Conn)
-        For Each v In values
-            cmd.Parameters.Add("?", v)
-        Next
-        Return cmd.ExecuteScalar()
-    End Function
-
     ''' <summary>The state after login: the user's rows (level 10, 1 ms stop and jump, sound off) and g_CurrentLevel.</summary>
     Private Shared Sub LoginUser(ByVal trainname As String)
-        If g_IndexForm Is Nothing Then
-            TestEnv.FreshDatabase()
-            Dim tForm As New LogoForm
-            tForm.Show()
-            Assert.True(TestEnv.WaitFor(Function() g_IndexForm IsNot Nothing AndAlso g_IndexForm.Visible AndAlso tForm.IsDisposed))
-        End If
+        TestEnv.StartProgram()
         TestEnv.FreshDatabase()
         g_UserID = "u1"
-        Sql("INSERT INTO UserInfo(UserID,SoundFlag) values(?,0)", g_UserID)
+        TestEnv.Sql("INSERT INTO UserInfo(UserID,SoundFlag) values(?,0)", g_UserID)
         Dim figures = New String() {"10", "1", "1", "1", "4", "1000"}
-        Sql("INSERT INTO SpeedLevel(UserID,[Level],EyeStop,EyeJump,RowsNum,WordsNum,Speed) values(?,?,?,?,?,?,?)", g_UserID, _
+        TestEnv.Sql("INSERT INTO SpeedLevel(UserID,[Level],EyeStop,EyeJump,RowsNum,WordsNum,Speed) values(?,?,?,?,?,?,?)", g_UserID, _
             DataProtection.DataEncryptor(figures(0)), DataProtection.DataEncryptor(figures(1)), DataProtection.DataEncryptor(figures(2)), _
             DataProtection.DataEncryptor(figures(3)), DataProtection.DataEncryptor(figures(4)), DataProtection.DataEncryptor(figures(5)))
-        Sql("INSERT INTO TrainDetail(UserID) values(?)", g_UserID)
-        Sql("INSERT INTO Article(UserID,ID,Category,Content) values(?,1,'短篇类',?)", g_UserID, DataProtection.DataEncryptor("快速阅读势在必行，激活潜能人人能行。"))
+        TestEnv.Sql("INSERT INTO TrainDetail(UserID) values(?)", g_UserID)
+        TestEnv.Sql("INSERT INTO Article(UserID,ID,Category,Content) values(?,1,'短篇类',?)", g_UserID, DataProtection.DataEncryptor("快速阅读势在必行，激活潜能人人能行。"))
         Call New DataOperator().SetSpeedLevel()
         g_CurrentTrainName = trainname
         g_UseMyArticleFlag = False
@@ -167,7 +154,7 @@ Public Class TrainingScreenTests
         Dim messages As List(Of String) = Nothing
         TestEnv.Ui(Sub()
                        LoginUser(g_FOCUSMOVE)
-                       Sql("INSERT INTO HelpInfo(ModuleName,Content) values(?,?)", g_FOCUSMOVE, "焦点移动训练介绍")
+                       TestEnv.Sql("INSERT INTO HelpInfo(ModuleName,Content) values(?,?)", g_FOCUSMOVE, "焦点移动训练介绍")
                        Dim f As New TrainForFocusMove
                        f.Show()
                        WhileShown(Of TrainBrief)(Sub() TestEnv.Click(f.PicBThelp), Sub(dlg) shown = dlg.TBinfo.Text)
