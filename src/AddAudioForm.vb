@@ -21,8 +21,8 @@ Public Class AddAudioForm
                 If .ShowDialog = DialogResult.OK Then
                     If .FileNames.Length > 0 Then
                         For Each file As String In .FileNames
-                            ' Example: "C:\music\a.mp3" gives "a.mp3".
-                            strName = file.Remove(0, file.LastIndexOf("\") + 1)
+                            ' Example: "C:\music\a.mp3" or "/music/a.mp3" gives "a.mp3".
+                            strName = file.Remove(0, file.LastIndexOfAny("\/") + 1)
                             ' An existing file of the same name is overwritten; clearing the
                             ' attributes next lets delete remove copied read-only files.
                             System.IO.File.Copy(file, m_Path & "\" & strName, True)

@@ -211,10 +211,10 @@ Partial Public Class BaseTrainFormClass
             CBaudiolist.Enabled = False
         Else
             For Each item As String In g_IndexForm.songs
-                ' Only the file name after the last backslash is shown, e.g. "C:\music\a.mp3"
-                ' becomes "a.mp3". With no backslash, LastIndexOf returns -1 and Remove(0, 0)
-                ' keeps the whole string.
-                CBaudiolist.Items.Add(item.Remove(0, item.LastIndexOf("\") + 1))
+                ' Only the file name after the last backslash or slash is shown, e.g.
+                ' "C:\music\a.mp3" becomes "a.mp3". With neither, LastIndexOfAny returns -1 and
+                ' Remove(0, 0) keeps the whole string.
+                CBaudiolist.Items.Add(item.Remove(0, item.LastIndexOfAny("\/") + 1))
             Next
             ' The flag is raised before SelectedIndex changes. songindex must be a valid index
             ' into the list just filled.

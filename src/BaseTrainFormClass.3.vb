@@ -140,9 +140,9 @@ Partial Public Class BaseTrainFormClass
                 CBaudiolist.Enabled = False
             Else
                 For Each s As String In g_IndexForm.songs
-                    ' Keeps only the text after the last backslash, so "C:\music\a.wma" becomes
-                    ' "a.wma". A name without a backslash stays whole, since LastIndexOf gives -1.
-                    CBaudiolist.Items.Add(s.Remove(0, s.LastIndexOf("\") + 1))
+                    ' Keeps only the text after the last backslash or slash, so "C:\music\a.wma"
+                    ' becomes "a.wma". A name with neither stays whole, since LastIndexOfAny gives -1.
+                    CBaudiolist.Items.Add(s.Remove(0, s.LastIndexOfAny("\/") + 1))
                 Next
                 Me.CBaudiolist.SelectedIndex = 0
                 CBbgaudio.Checked = True

@@ -31,10 +31,6 @@ Partial Public Class MemoryMainForm
 
     Private Sub MemoryMainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        LBstatus.Text = "帐号：" & g_UserID & "  级别：第" & g_CurrentLevel.level.ToString() & _
-        "级（" & g_CurrentLevel.speed.ToString() & "字/分钟）  训练课程： 超级记忆训练"
-
-
         Dim rec As Rectangle = Screen.PrimaryScreen.Bounds
         ' A screen exactly 800 pixels wide gets the 800×600 layout.
         If rec.Width > 800 Then
@@ -307,6 +303,8 @@ Partial Public Class MemoryMainForm
 
     Private Sub MemoryMainForm_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         Me.Location = g_WindowLocation
+        LBstatus.Text = "帐号：" & g_UserID & "  级别：第" & g_CurrentLevel.level.ToString() & _
+        "级（" & g_CurrentLevel.speed.ToString() & "字/分钟）  训练课程： 超级记忆训练"
     End Sub
 
     Private Sub MemoryMainForm_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate

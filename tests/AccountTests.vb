@@ -142,9 +142,10 @@ Public Class AccountTests
     <Fact>
     Public Sub UploadRaisesLevelAndReplacesUsedMaterial()
         Dim hub = ReadyToUpload("up1", 5)
+        TestEnv.Ui(Sub() TestEnv.Sql("update Article set UsedTimes=0 where UserID=? and ID=13", "up1"))
         Dim msgs = Drive(Sub() TestEnv.Click(hub.PicBTupload))
         Assert.Contains("速度级别将增加 1 级", Assert.Single(msgs))
-        Assert.Equal("21,22,23", ArticleIDs("up1"))
+        Assert.Equal("13,21,22,23", ArticleIDs("up1"))
         TestEnv.Ui(Sub()
                        Assert.Equal(6, g_CurrentLevel.level)
                        Assert.Contains("第6级", hub.LBstatus.Text)
@@ -168,6 +169,37 @@ Public Class AccountTests
                        hub.Close()
                    End Sub)
         Assert.Equal(0, ServerData.Rows("TestResult").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub MemoryWindowShowsTheAccountLoggedInAgain()
+        NewAccount("mem1", 1, 3)
+        Drive(Sub() OpenLogin("mem1", "pw", "BTcheck", "BTlogin"))
+        TestEnv.Ui(Sub() ServerData.AddAccount("mem2", "pw", 1, 4, 1))
+        Drive(Sub()
+                  TestEnv.StartProgram()
+                  TestEnv.Click(g_IndexForm.PicBTmemory)
+                  Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+                  AddHandler t.Tick, Sub()
+                                         For Each f In Application.OpenForms.OfType(Of LoginForm).ToList
+                                             t.Stop()
+                                             f.TBuserid.Text = "mem2"
+                                             f.TBpwd.Text = "pw"
+                                             f.BTcheck.PerformClick()
+                                             f.BTlogin.PerformClick()
+                                         Next
+                                     End Sub
+                  t.Start()
+                  g_MemoryMainForm.MenuItem3.PerformClick()
+                  t.Dispose()
+                  TestEnv.Click(g_IndexForm.PicBTmemory)
+              End Sub)
+        TestEnv.Ui(Sub()
+                       Assert.True(g_MemoryMainForm.Visible)
+                       Assert.StartsWith("帐号：mem2  级别：第4级", g_MemoryMainForm.LBstatus.Text)
+                       g_MemoryMainForm.Hide()
+                       g_IndexForm.Show()
+                   End Sub)
     End Sub
 
     <Fact>

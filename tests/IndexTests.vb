@@ -34,19 +34,15 @@ Public Class IndexTests
 
     <Fact>
     Public Sub WebsiteMenuItemSendsItsAddressToANewWindow()
-        Dim out As New StringWriter
-        Dim old = Console.Out
-        Console.SetOut(out)
-        Try
-            TestEnv.Ui(Sub()
-                           TestEnv.StartProgram()
-                           g_IndexForm.MenuItem4.PerformClick()
-                           g_IndexForm.MenuItem1.PerformClick()
-                       End Sub)
-        Finally
-            Console.SetOut(old)
-        End Try
-        Assert.Contains(g_HttpWebSite & "/?soft target=_blank", out.ToString)
-        Assert.Contains(g_HttpWebSite & "/clientVisite/onlineTalkQQ1.html target=", out.ToString)
+        TestEnv.Ui(Sub()
+                       TestEnv.StartProgram()
+                       g_IndexForm.MenuItem4.PerformClick()
+                       g_IndexForm.MenuItem1.PerformClick()
+                       For Each url In {g_HttpWebSite & "/?soft", g_HttpWebSite & "/clientVisite/onlineTalkQQ1.html"}
+                           Dim w = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = url)
+                           Assert.True(w.Visible)
+                           w.Close()
+                       Next
+                   End Sub)
     End Sub
 End Class

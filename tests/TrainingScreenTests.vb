@@ -49,6 +49,25 @@ Public Class TrainingScreenTests
     End Sub
 
     <Fact>
+    Public Sub SongListShowsBareFileNames()
+        Dim song = Path.Combine(Application.StartupPath, "songs", "c.mid")
+        File.WriteAllBytes(song, New Byte(7999) {})
+        Try
+            TestEnv.Ui(Sub()
+                           LoginUser(g_FOCUSMOVE)
+                           g_IndexForm.GetWMAfileName()
+                           Dim f As New TrainForFocusMove
+                           f.Show()
+                           Assert.Equal("c.mid", Assert.Single(CType(Ctl(f, "CBaudiolist"), ComboBox).Items))
+                           f.Dispose()
+                       End Sub)
+        Finally
+            File.Delete(song)
+            TestEnv.Ui(Sub() g_IndexForm.GetWMAfileName())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FocusMoveSessionRunByItsTimersAddsOneToItsCount()
         TestEnv.Ui(Sub()
                        LoginUser(g_FOCUSMOVE)

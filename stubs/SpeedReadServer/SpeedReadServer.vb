@@ -5,6 +5,7 @@
 ' 按代理要求的元素名应答（<操作Response><操作Result>及ByRef参数）；DataSet以内联架构加diffgram传送；失败时应答SOAP Fault。
 ' 数据：一个XML DataSet文件（第二个参数，默认为exe旁的SpeedReadServer.xml），每次请求时重新读取，改动后写回。
 ' 表Account、Article、Question由测试写入；收到的TestResult、TrainDetail和SelfArticle也保存在其中。
+' 表Sent记录已发给各帐号的文章ID：DownLoadArticle重发全部并重新记录，ReceiveUpLoadData只发未发过的。
 ' 密码和级别数据按DataProtection.DataEncryptor的结果原样保存和比较。IsPaid默认为0，替身自己从不设置它。
 Imports System.IO
 Imports System.Net
@@ -70,6 +71,9 @@ Module SpeedReadServer
             Case "CheckAndGetDictInfo"
                 Return {"CheckAndGetDictInfoResult", Pick(New DataSet, data.Tables("Account"), accountFilter, "Account", "DictID", "DictName")}
             Case "DownLoadArticle"
+                For Each r As DataRow In data.Tables("Sent").Select("UserID=" & Quote(userid))
+                    r.Delete()
+                Next
                 Return {"DownLoadArticleResult", Articles(data, op)}
             Case "ReceiveUpLoadData"
                 Dim rds As DataSet = ReadDataSet(op("trainresultds", m_NS))
@@ -80,7 +84,6 @@ Module SpeedReadServer
                 Dim newlevel As Integer = CInt(Arg(op, "speedlevel"))
                 If tmpSum / rds.Tables("TestResult").Rows.Count >= 60 Then newlevel += 1
                 data.Merge(rds, False, MissingSchemaAction.Add)
-                SaveData(data)
                 Return {"ReceiveUpLoadDataResult", Articles(data, op), "newlevel", Math.Min(newlevel, 63), "newversion", "", "sysmessage", "", "fbturl", ""}
             Case "UpdateServerLevel"
                 For Each r As DataRow In data.Tables("Account").Select("UserID=" & Quote(userid))
@@ -107,15 +110,23 @@ Module SpeedReadServer
         Throw New NotSupportedException("不支持的操作：" & op.LocalName)
     End Function
 
-    ''' <summary>该词库（DictID）的测试、阅读和短篇文章（去掉已用过的ID）及测试文章的试题</summary>
+    ''' <summary>该词库（DictID）的测试、阅读和短篇文章（去掉已用过和已发给该帐号的ID）及测试文章的试题；所发的ID记入Sent并保存</summary>
     Private Function Articles(ByVal data As DataSet, ByVal op As XmlElement) As DataSet
         Dim ds As New DataSet
         Dim tmpNames() As String = {"TestArticle", "ReadArticle", "ShortArticle"}
         Dim tmpCategory() As String = {"测试类", "阅读类", "短篇类"}
         Dim tmpUsed() As String = {Arg(op, "usedtestid"), Arg(op, "usedreadid"), Arg(op, "usedshortid")}
-        For i As Integer = 0 To 2
-            Pick(ds, data.Tables("Article"), "DictID=" & Arg(op, "dictid") & " AND Category='" & tmpCategory(i) & "' AND ID NOT IN (-1" & If(tmpUsed(i) = "", "", "," & tmpUsed(i)) & ")", tmpNames(i), "ID", "Category", "Content")
+        Dim tmpSent As String = ""
+        For Each r As DataRow In data.Tables("Sent").Select("UserID=" & Quote(Arg(op, "userid")))
+            tmpSent &= "," & r("ArticleID")
         Next
+        For i As Integer = 0 To 2
+            Pick(ds, data.Tables("Article"), "DictID=" & Arg(op, "dictid") & " AND Category='" & tmpCategory(i) & "' AND ID NOT IN (-1" & tmpSent & If(tmpUsed(i) = "", "", "," & tmpUsed(i)) & ")", tmpNames(i), "ID", "Category", "Content")
+            For Each r As DataRow In ds.Tables(tmpNames(i)).Rows
+                data.Tables("Sent").Rows.Add(Arg(op, "userid"), r("ID"))
+            Next
+        Next
+        SaveData(data)
         Dim tmpIDs As String = ""
         For Each r As DataRow In ds.Tables("TestArticle").Rows
             tmpIDs &= "," & r("ID")
@@ -161,6 +172,7 @@ Module SpeedReadServer
         AddTable(ds, "Article", "ID#,Category,Content,DictID#")
         AddTable(ds, "Question", "ArticleID#,Question,Option1,Option2,Option3,Option4,QuestionType#")
         AddTable(ds, "SelfArticle", "UserID,Title,Content")
+        AddTable(ds, "Sent", "UserID,ArticleID#")
         If File.Exists(m_DataFile) Then ds.ReadXml(m_DataFile)
         For Each r As DataRow In ds.Tables("Account").Select("IsPaid IS NULL")
             r("IsPaid") = 0
