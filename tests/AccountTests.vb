@@ -179,19 +179,13 @@ Public Class AccountTests
         Drive(Sub()
                   TestEnv.StartProgram()
                   TestEnv.Click(g_IndexForm.PicBTmemory)
-                  Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
-                  AddHandler t.Tick, Sub()
-                                         For Each f In Application.OpenForms.OfType(Of LoginForm).ToList
-                                             t.Stop()
-                                             f.TBuserid.Text = "mem2"
-                                             f.TBpwd.Text = "pw"
-                                             f.BTcheck.PerformClick()
-                                             f.BTlogin.PerformClick()
-                                         Next
-                                     End Sub
-                  t.Start()
-                  g_MemoryMainForm.MenuItem3.PerformClick()
-                  t.Dispose()
+                  TestEnv.WhileShown(Of LoginForm)(Sub() g_MemoryMainForm.MenuItem3.PerformClick(),
+                                                   Sub(f)
+                                                       f.TBuserid.Text = "mem2"
+                                                       f.TBpwd.Text = "pw"
+                                                       f.BTcheck.PerformClick()
+                                                       f.BTlogin.PerformClick()
+                                                   End Sub)
                   TestEnv.Click(g_IndexForm.PicBTmemory)
               End Sub)
         TestEnv.Ui(Sub()

@@ -90,6 +90,26 @@ Public Module TestEnv
            End Sub)
         Return texts
     End Function
+    ''' <summary>Runs the action; when a dialog of type T comes up, hands it to onShown and closes it.</summary>
+    Public Sub WhileShown(Of T As Form)(ByVal action As Action, ByVal onShown As Action(Of T))
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In New ArrayList(Application.OpenForms)
+                                    If TypeOf f Is T AndAlso f.Visible Then
+                                        tm.Stop()
+                                        onShown(CType(f, T))
+                                        f.Close()
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            action()
+        Finally
+            tm.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Sub main's steps (the database, when not open yet), then LogoForm, which makes and shows the index window.</summary>
     Public Sub StartProgram()
         If g_IndexForm IsNot Nothing Then Return

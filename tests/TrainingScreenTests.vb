@@ -28,26 +28,6 @@ Public Class TrainingScreenTests
         Return f.Controls.Find(name, True)(0)
     End Function
 
-    ''' <summary>Runs the action; when a dialog of type T comes up, hands it to onShown and closes it.</summary>
-    Private Shared Sub WhileShown(Of T As Form)(ByVal action As Action, ByVal onShown As Action(Of T))
-        Dim tm As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In New ArrayList(Application.OpenForms)
-                                    If TypeOf f Is T AndAlso f.Visible Then
-                                        tm.Stop()
-                                        onShown(CType(f, T))
-                                        f.Close()
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Try
-            action()
-        Finally
-            tm.Dispose()
-        End Try
-    End Sub
-
     <Fact>
     Public Sub SongListShowsBareFileNames()
         Dim song = Path.Combine(Application.StartupPath, "songs", "c.mid")
@@ -153,7 +133,7 @@ Public Class TrainingScreenTests
                        Dim f As New TrainForFocusMove
                        f.Show()
                        Dim title As String = Nothing
-                       WhileShown(Of ClassInfo)(Sub() TestEnv.Click(Ctl(f, "PicBTclass")), _
+                       TestEnv.WhileShown(Of ClassInfo)(Sub() TestEnv.Click(Ctl(f, "PicBTclass")), _
                                                 Sub(dlg)
                                                     Dim item = CType(dlg.Panel1.Controls(2), UCtrainitem)
                                                     title = item.Title
@@ -176,7 +156,7 @@ Public Class TrainingScreenTests
                        TestEnv.Sql("INSERT INTO HelpInfo(ModuleName,Content) values(?,?)", g_FOCUSMOVE, "焦点移动训练介绍")
                        Dim f As New TrainForFocusMove
                        f.Show()
-                       WhileShown(Of TrainBrief)(Sub() TestEnv.Click(f.PicBThelp), Sub(dlg) shown = dlg.TBinfo.Text)
+                       TestEnv.WhileShown(Of TrainBrief)(Sub() TestEnv.Click(f.PicBThelp), Sub(dlg) shown = dlg.TBinfo.Text)
                        g_CurrentTrainName = g_EYESHOT
                        messages = TestEnv.CaptureMessages(Sub() TestEnv.Click(f.PicBThelp))
                        f.Dispose()
