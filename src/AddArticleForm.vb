@@ -207,10 +207,12 @@ Public Class AddArticleForm
       TBtitle.Focus() : TBtitle.SelectAll()
       Return False
     Else
+      ' FillListData rebinds the list, whose SelectedIndexChanged overwrites m_CurSelectedIndex,
+      ' so the index is kept first. Reselecting reloads the fields through SelectedIndexChanged and
+      ' resets the buttons to the unedited state.
+      Dim curIndex As Integer = m_CurSelectedIndex
       FillListData()
-      ' Reselecting reloads the fields through SelectedIndexChanged and resets the buttons to the
-      ' unedited state.
-      LBitem.SelectedIndex = m_CurSelectedIndex
+      LBitem.SelectedIndex = curIndex
     End If
 
     Return True
@@ -364,14 +366,16 @@ Public Class AddArticleForm
                 Dim objDataOpr As New DataOperator
                 If Not objDataOpr.SaveNewUserArticle(fileName & "_" & i.ToString, substring) Then
                   MessageBox.Show("文章导入失败！请重新导入！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                  Exit For
+                  FillListData()
+                  Exit Sub
                 End If
               End While
             Else
               Dim objDataOpr As New DataOperator
               If Not objDataOpr.SaveNewUserArticle(fileName, fileText) Then
                 MessageBox.Show("文章导入失败！请重新导入！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Exit For
+                FillListData()
+                Exit Sub
               End If
             End If
           Next
@@ -386,6 +390,8 @@ Public Class AddArticleForm
         FillListData()
       End With
     Catch ex As Exception
+      MessageBox.Show("文章导入失败！" & ex.Message, "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+      FillListData()
     End Try
   End Sub
 
@@ -494,16 +500,28 @@ Public Class AddArticleForm
 
 
       Dim drCurRow As DataRow
+      Dim usedNames As New List(Of String)
       For Each drCurRow In m_ItemInfoTable.Rows
-        fullFileName = strFolderName & "\" & drCurRow.Item("title").ToString.Trim & ".txt"
+        ' Characters not allowed in file names become "_", and a title already used in this backup
+        ' gets the article's ID added, so every article keeps a file of its own.
+        fileName = drCurRow.Item("title").ToString.Trim
+        For Each c As Char In System.IO.Path.GetInvalidFileNameChars()
+          fileName = fileName.Replace(c, "_"c)
+        Next
+        If usedNames.Contains(fileName.ToUpper) Then fileName &= "_" & drCurRow.Item("ID").ToString
+        usedNames.Add(fileName.ToUpper)
+        fullFileName = strFolderName & "\" & fileName & ".txt"
         fileText = drCurRow.Item("content")
         objFileStream = System.IO.File.Create(fullFileName)
-        ' Each article becomes one file named after its trimmed title, written in the system ANSI
-        ' code page. The loop uses the table as last loaded by FillListData.
+        ' Each article becomes one file, written in the system ANSI code page. The loop uses the
+        ' table as last loaded by FillListData.
         objStreamWriter = New System.IO.StreamWriter(objFileStream, System.Text.Encoding.Default)
-        objStreamWriter.Write(fileText)
-        objStreamWriter.Close()
-        objFileStream.Close()
+        Try
+          objStreamWriter.Write(fileText)
+        Finally
+          objStreamWriter.Close()
+          objFileStream.Close()
+        End Try
       Next
 
       ' The reported count is the number of rows in the loaded table.

@@ -36,7 +36,8 @@ Public Class AddAudioForm
                 End If
             End With
         Catch ex As Exception
-
+            MessageBox.Show("添加背景音乐失败！" & ex.Message, "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            FillAudioList()
         End Try
     End Sub
     Public Sub FillAudioList()
@@ -44,10 +45,10 @@ Public Class AddAudioForm
 
         LBaudio.Items.Clear()
         For Each Filename In IO.Directory.GetFiles(m_Path)
-            If (Filename.ToUpper.IndexOf(".MP3") > 0) Or _
-            (Filename.ToUpper.IndexOf(".WMA") > 0) Or _
-            (Filename.ToUpper.IndexOf(".WAV") > 0) Or _
-            (Filename.ToUpper.IndexOf(".MID") > 0) Then
+            If (Filename.ToUpper.EndsWith(".MP3")) Or _
+            (Filename.ToUpper.EndsWith(".WMA")) Or _
+            (Filename.ToUpper.EndsWith(".WAV")) Or _
+            (Filename.ToUpper.EndsWith(".MID")) Then
                 ' Strips the folder and its backslash, so each item is a bare file name that the
                 ' add and delete handlers join back onto m_Path.
                 LBaudio.Items.Add(Filename.Remove(0, m_Path.Length + 1))
@@ -69,7 +70,8 @@ Public Class AddAudioForm
             System.IO.File.Delete(m_Path & "\" & LBaudio.SelectedItem.ToString)
             FillAudioList()
         Catch ex As Exception
-
+            MessageBox.Show("删除背景音乐失败！" & ex.Message, "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            FillAudioList()
         End Try
     End Sub
     Private Sub BTclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTclose.Click

@@ -335,7 +335,7 @@ Public Class DataOperator
             '1.1计算测试总次数，若少于5次，则不允许上传
             '在有关客户端设置文章使用次数的地方加以限制，若最后一篇测试文章使用次数大于1，则将系统强制返回“水平测试”的主界面！（在更新客户端信息时限制后续的处理步骤：阅读类文章的选择和读取）
 
-            Dim totalnum As Integer = 0 '总训练次数
+            Dim totalnum As Integer = 0 '已训练过的单元数
             Dim flag2 As Boolean = True
             Dim i As Integer
             cmd.CommandText = "select EyeShotCount from TrainDetail where UserID=@userid"
@@ -347,7 +347,7 @@ Public Class DataOperator
             Else
                 Dim arr() As String = tmp.Split(",")
                 For i = 0 To UBound(arr)
-                    totalnum = totalnum + CInt(arr(i))
+                    If CInt(arr(i)) > 0 Then totalnum = totalnum + 1
                 Next
                 If totalnum < 4 Then flag2 = False
             End If
@@ -365,7 +365,7 @@ Public Class DataOperator
             Else
                 Dim arr() As String = tmp.Split(",")
                 For i = 0 To UBound(arr)
-                    totalnum = totalnum + CInt(arr(i))
+                    If CInt(arr(i)) > 0 Then totalnum = totalnum + 1
                 Next
                 If totalnum < 4 Then flag2 = False
             End If
@@ -383,7 +383,7 @@ Public Class DataOperator
             Else
                 Dim arr() As String = tmp.Split(",")
                 For i = 0 To UBound(arr)
-                    totalnum = totalnum + CInt(arr(i))
+                    If CInt(arr(i)) > 0 Then totalnum = totalnum + 1
                 Next
                 If totalnum < 2 Then flag2 = False
             End If
@@ -418,6 +418,7 @@ Public Class DataOperator
         Catch ex As Exception
             cds = Nothing
             g_SystemMsg = "与服务器交换数据失败！" & vbLf & vbLf & "请检查您的电脑是否已经联网，或重新上传！" & "(" & ex.Message & ")"
+            Return Nothing
         Finally
             cmd.Dispose()
             rds.Dispose()
@@ -683,7 +684,7 @@ Public Class DataOperator
             With cmd
                 ws.Url = g_WebServiceURL
                 ws.Timeout = g_ServerTimeOut
-                '在客户端数据库中读取客户机保存的测试结果和训练明细，然后将其删除
+                '在客户端数据库中读取客户机保存的测试结果和训练明细，上传到服务器后将其删除（上传失败时不删除）
                 testnum = .ExecuteScalar
                 If testnum < 5 Then
                     MessageBox.Show("必须完成至少" & 5.ToString & "次水平测试后，您的训练结果才具有上传的价值！" & vbCrLf & vbCrLf & "您目前仅完成了" & testnum.ToString & "次！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
@@ -697,6 +698,8 @@ Public Class DataOperator
                     .CommandText = "select * from TrainDetail where UserID=@userid"
                     da.SelectCommand = cmd
                     da.Fill(traintable)
+                    Dim newlevel As Integer, newversion As String = "", sysmessage As String = "", fbturl As String = ""
+                    ws.ReceiveUpLoadData(g_UserID, ds, GetUsedArticleIDbyCategory("短篇类"), GetUsedArticleIDbyCategory("阅读类"), GetUsedArticleIDbyCategory("测试类"), g_CurrentLevel.level, newlevel, newversion, sysmessage, 0, fbturl)
                     .CommandText = "delete from TestResult where UserID=@userid"
                     .ExecuteNonQuery()
                     .CommandText = "delete from TrainDetail where UserID=@userid"
@@ -936,14 +939,14 @@ Public Class DataOperator
                             End Try
                         Case 2
                             Try
-                                cmd.CommandText = "UPDATE UserInfo set UserPWD=@userpwd,UserNameCN=@usernamecn,UserEmail=@useremail where UserID=@userid"
+                                cmd.CommandText = "UPDATE UserInfo set UserPWD=@userpwd,UserNameCN=@usernamecn,UserEmail=@useremail,ClassName=@classname where UserID=@userid"
                                 cmd.Parameters.Clear()
                                 With cmd.Parameters
                                     .Add("@userpwd", rows(0).Item("UserPwd"))
                                     .Add("@usernamecn", rows(0).Item("UserNameCN"))
                                     .Add("@useremail", rows(0).Item("UserEmail"))
-                                    .Add("@userid", rows(0).Item("UserID"))
                                     .Add("@classname", dictname) '2014-09-06
+                                    .Add("@userid", rows(0).Item("UserID"))
                                 End With
                                 cmd.ExecuteNonQuery()
                                 cmd.Parameters.Clear()

@@ -11,7 +11,7 @@ Public Class IndexForm
 
     End Sub
 
-    Private Declare Function WinExec Lib "kernel32" (ByVal lpCmdLine As String, ByVal nCmdShow As Long) As Long
+    Private Declare Function WinExec Lib "kernel32" (ByVal lpCmdLine As String, ByVal nCmdShow As Integer) As Integer
 
     '声明背景图片
     Dim bgimg1024 As Image = New Bitmap(GetEmbeddedResource(g_BgIndexForm(g_BgImgIndex)))
@@ -94,9 +94,8 @@ Public Class IndexForm
         Dim filename As String
         Dim index As Integer
         For Each filename In files
-            ' A name counts as music if it contains one of these extensions, in any case, anywhere
-            ' after its first character.
-            If filename.ToUpper.IndexOf(".MP3") > 0 Or filename.ToUpper.IndexOf(".WMA") > 0 Or filename.ToUpper.IndexOf(".WAV") > 0 Or filename.ToUpper.IndexOf(".MID") > 0 Then
+            ' A name counts as music if it ends with one of these extensions, in any case.
+            If filename.ToUpper.EndsWith(".MP3") Or filename.ToUpper.EndsWith(".WMA") Or filename.ToUpper.EndsWith(".WAV") Or filename.ToUpper.EndsWith(".MID") Then
                 ReDim Preserve songs(index)
                 songs(index) = filename
                 index += 1
@@ -151,13 +150,13 @@ Public Class IndexForm
         Me.Activate()
         '记录窗体的位置，在显示登录窗体或者使用窗体时，提供使用
         g_WindowLocation = Me.Location
-        ' Everything in Finally runs even when reading the songs folder or starting the player
-        ' throws. The tree and the hint timer come up with or without music.
+        ' Everything in Finally runs even when reading the songs folder throws. The tree and the
+        ' hint timer come up with or without music, and the player exists either way.
         Try
-            '先查找歌曲文件
-            GetWMAfileName()
-            '再实例化
+            '先实例化
             g_MusicPlayer = New MusicPlayer(Me.Handle)
+            '再查找歌曲文件
+            GetWMAfileName()
             ' songs stays Nothing when no music file was found. In that case nothing plays and
             ' Timer1 stays off, so Timer1_Tick never sees an empty list.
             If songs IsNot Nothing Then
@@ -204,6 +203,7 @@ Public Class IndexForm
                 Me.Size = New Size(0, 0)
                 Me.SendToBack()
             End If
+            frmLogin.Dispose()
         Else
             g_CheckUserFlag = True
         End If

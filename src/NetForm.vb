@@ -53,7 +53,7 @@ Partial Public Class NetForm
                 ' correct the field.
                 Me.DialogResult = System.Windows.Forms.DialogResult.None
                 Exit Sub
-            ElseIf Not IsNumeric(TBport.Text.Trim) And TBport.Text.Trim <> "" Then
+            ElseIf Not Integer.TryParse(TBport.Text.Trim, 0) And TBport.Text.Trim <> "" Then
                 MessageBox.Show("设置有误：端口应该是数字，请检查！" & ControlChars.CrLf & ControlChars.CrLf & "若您不清楚，请咨询您所在网络的管理员。", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 TBport.Focus()
                 TBport.SelectAll()
@@ -69,7 +69,8 @@ Partial Public Class NetForm
             g_ProxyInfo.logindomain = TBdomain.Text.Trim
             g_ProxyInfo.loginname = TBname.Text.Trim
             g_ProxyInfo.loginpwd = TBpwd.Text.Trim
-            SetProxyInfo()
+            ' The dialog stays open when the address or port is not valid.
+            If Not SetProxyInfo() Then Exit Sub
         Else
             ' A WebProxy with no address is stored when the box is unchecked.
             g_ProxyInfo.ieProxy = New System.Net.WebProxy
@@ -91,14 +92,18 @@ Partial Public Class NetForm
         End If
     End Sub
 
-    Private Sub SetProxyInfo()
+    Private Function SetProxyInfo() As Boolean
         Try
             '设置全局WebProxy信息
             g_ProxyInfo.ieProxy = New System.Net.WebProxy(g_ProxyInfo.host, g_ProxyInfo.port)
             g_ProxyInfo.ieProxy.Credentials = New Net.NetworkCredential(g_ProxyInfo.loginname, g_ProxyInfo.loginpwd, g_ProxyInfo.logindomain)
+            Return True
         Catch ex As Exception
+            MessageBox.Show("设置有误：代理服务器地址或端口无效，请检查！" & ControlChars.CrLf & ControlChars.CrLf & "若您不清楚，请咨询您所在网络的管理员。", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            TBhost.Focus()
+            Return False
         End Try
-    End Sub
+    End Function
 
     Private Sub TBdomain_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TBdomain.KeyDown
         ' Key code 13 is Enter, which runs the same validation as the OK button.

@@ -139,11 +139,14 @@ Module UserInfoModule
         tmpSourceFile = Application.StartupPath + "\temp\" + valFile
 
         Dim fin As New StreamReader(GetEmbeddedResource(valFile))
-        Dim fout As StreamWriter = File.CreateText(tmpSourceFile)
-        fout.Write(fin.ReadToEnd())
-
-        fin.Close()
-        fout.Close()
+        Dim fout As StreamWriter = Nothing
+        Try
+            fout = File.CreateText(tmpSourceFile)
+            fout.Write(fin.ReadToEnd())
+        Finally
+            fin.Close()
+            If fout IsNot Nothing Then fout.Close()
+        End Try
 
         valAxIE.Navigate(tmpSourceFile)
     End Sub
@@ -208,8 +211,12 @@ Module UserInfoModule
         tmpBitmap = New Bitmap(tmpWidth, valControl.ClientRectangle.Height)
         tmpGraphics = Graphics.FromImage(tmpBitmap)
         tmpGraphics.Clear(valControl.BackColor)
-        tmpGraphics.DrawImage(New Bitmap(GetEmbeddedResource(valImgName)), 0, 0, valControl.ClientRectangle, GraphicsUnit.Pixel)
+        Dim tmpImage As New Bitmap(GetEmbeddedResource(valImgName))
+        tmpGraphics.DrawImage(tmpImage, 0, 0, valControl.ClientRectangle, GraphicsUnit.Pixel)
         e.Graphics.DrawImage(tmpBitmap, 0, 0)
+        tmpImage.Dispose()
+        tmpGraphics.Dispose()
+        tmpBitmap.Dispose()
     End Sub
 
     Public Sub InitSpeedLevelTable()

@@ -172,6 +172,31 @@ Public Class AccountTests
     End Sub
 
     <Fact>
+    Public Sub ForcedUploadSendsTheResultsBeforeDeletingThem()
+        Dim hub = ReadyToUpload("up3", 5)
+        Assert.Empty(TestEnv.CaptureMessages(Sub()
+                                                 hub.Close()
+                                                 Call New DataOperator().UploadTestResult00()
+                                             End Sub))
+        Assert.Equal(5, ServerData.Rows("TestResult").Rows.Count)
+        TestEnv.Ui(Sub() Assert.Equal(0L, CLng(TestEnv.Sql("select count(*) from TestResult where UserID=?", "up3"))))
+    End Sub
+
+    <Fact>
+    Public Sub ProxyPortOutOfRangeKeepsTheNetworkSettingsOpen()
+        Dim result As DialogResult
+        Dim msgs = TestEnv.CaptureMessages(Sub() TestEnv.WhileShown(Of NetForm)(Sub() result = New NetForm().ShowDialog(),
+                                                                                Sub(f)
+                                                                                    f.CHKproxy.Checked = True
+                                                                                    f.TBhost.Text = "127.0.0.1"
+                                                                                    f.TBport.Text = "70000"
+                                                                                    f.Button1.PerformClick()
+                                                                                End Sub))
+        Assert.StartsWith("设置有误", Assert.Single(msgs))
+        Assert.NotEqual(DialogResult.OK, result)
+    End Sub
+
+    <Fact>
     Public Sub MemoryWindowShowsTheAccountLoggedInAgain()
         NewAccount("mem1", 1, 3)
         Drive(Sub() OpenLogin("mem1", "pw", "BTcheck", "BTlogin"))

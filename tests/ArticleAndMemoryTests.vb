@@ -69,6 +69,31 @@ Public Class ArticleAndMemoryTests
     End Sub
 
     <Fact>
+    Public Sub BackupWritesEveryArticleToAFileOfItsOwn()
+        TestEnv.Ui(Sub()
+                       TestEnv.FreshDatabase()
+                       g_UserID = "tester"
+                       For Each a In {"同名|甲", "同名|乙", "上/下|丙"}
+                           Call New DataOperator().SaveNewUserArticle(a.Split("|")(0), a.Split("|")(1))
+                       Next
+                       Dim folder As String = Path.Combine(TestEnv.WorkDir, "backup")
+                       If Directory.Exists(folder) Then Directory.Delete(folder, True)
+                       Directory.CreateDirectory(folder)
+                       Dim msgs As New List(Of String)
+                       Dim fm As New AddArticleForm
+                       fm.Show()
+                       fm.FolderBrowserDialog1.SelectedPath = folder
+                       Dim t = Answer(Sub(f) If f.GetType.Name = "DialogForm" Then ClickLater(f, f.AcceptButton), msgs)
+                       fm.BTbackup.PerformClick()
+                       t.Dispose()
+                       Assert.StartsWith("共有 3 篇", msgs.Last)
+                       Dim texts = Directory.GetFiles(folder).Select(Function(f) IO.File.ReadAllText(f, System.Text.Encoding.Default)).OrderBy(Function(x) x).ToArray
+                       Assert.Equal({"丙", "乙", "甲"}.OrderBy(Function(x) x).ToArray, texts)
+                       fm.Close()
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DemoAccountIsRefusedThirdArticleAndImport()
         Dim fm As AddArticleForm = Nothing
         TestEnv.Ui(Sub()

@@ -50,6 +50,22 @@ Public Class MusicTests
     End Sub
 
     <Fact>
+    Public Sub MenuPausesMusicEvenWithoutASongsFolder()
+        TestEnv.Ui(Sub()
+                       Dim folder As String = Path.GetDirectoryName(m_Songs(0))
+                       If Directory.Exists(folder) Then Directory.Delete(folder, True)
+                       g_MusicPlayer = Nothing
+                       Dim frm As New IndexForm
+                       frm.Show()
+                       Directory.CreateDirectory(folder)
+                       Assert.Null(frm.songs)
+                       frm.MenuItem2.PerformClick()
+                       Assert.True(g_MusicPlayer.IsPaused)
+                       frm.Dispose()
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub VolumeButtonsTurnOffAtHundredAndThousand()
         TestEnv.Ui(Sub()
                        Dim frmIndex = ShowIndexWithSongs()

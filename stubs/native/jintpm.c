@@ -117,7 +117,7 @@ int PlaySound(const char *name, int hmod, int flags)
  * put one beside it (a copy of mono, so the process is named like the program, as on Windows).
  * Returns 33 when started, 2 when the program is missing.
  */
-int64_t WinExec(const char *cmdLine, int64_t cmdShow)
+int WinExec(const char *cmdLine, int cmdShow)
 {
     char line[4096], prog[4096], launcher[4096], *args[64], *tok;
     int n = 1;
