@@ -486,19 +486,19 @@ Public Class TrainForEyeShot
             m_TableMaxSeconds = 0
             skiptimer.Enabled = False
             skiptimer.Stop()
+            ' Ticks are 100 ns units, so dividing by 10,000,000 gives seconds. For example,
+            ' 123,456,789 ticks is 12.346 s.
+            testScore = Math.Round((Now.Ticks - m_TableTimeFromStart) / 10000000, 3)
             ' The last grid of the cycle removes the grid panel and stops instead of building
             ' another grid.
             If m_TotalLoopTimesForPerTrain = 0 Then
                 If m_PanelControl IsNot Nothing Then m_PanelControl.Dispose()
                 StopTrain()
-                Exit Sub
+            Else
+                m_TotalLoopTimesForPerTrain = m_TotalLoopTimesForPerTrain - 1
+                m_TableCorrectStr = CreateTable()
             End If
-            m_TotalLoopTimesForPerTrain = m_TotalLoopTimesForPerTrain - 1
-            m_TableCorrectStr = CreateTable()
             bestScore = SQLOperater.GetBestScoreOfTable()
-            ' Ticks are 100 ns units, so dividing by 10,000,000 gives seconds. For example,
-            ' 123,456,789 ticks is 12.346 s.
-            testScore = Math.Round((Now.Ticks - m_TableTimeFromStart) / 10000000, 3)
             ' The score is capped at the time limit of one second per cell, e.g. 9 s for a 3×3
             ' grid.
             If testScore > TableSize ^ 2 Then

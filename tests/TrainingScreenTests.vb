@@ -126,6 +126,63 @@ Public Class TrainingScreenTests
         Assert.EndsWith("您的最好成绩是：" & best.ToString & "秒。", messages(0))
     End Sub
 
+    ''' <summary>Starts the number table (exercise 2) with a cycle of the given minutes and returns its cells in click order.</summary>
+    Private Shared Function StartNumberTable(ByVal f As TrainForEyeShot, ByVal cycle As Single) As List(Of Label)
+        f.Show()
+        TestEnv.Click(f.PicBTnext)
+        GetType(BaseTrainFormClass).GetField("m_TrainCycle", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, cycle)
+        TestEnv.Click(Ctl(f, "PicBTstart"))
+        Return Ctl(f, "Panel1").Controls.OfType(Of Panel)().Single().Controls.OfType(Of Label)().OrderBy(Function(c) CInt(c.Text)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub NumberTableTimeEndsAtTheLastClickBeforeTheNextGrid()
+        Dim best, nextGrid As Single
+        TestEnv.Ui(Sub()
+                       LoginUser(g_EYESHOT)
+                       Dim f As New TrainForEyeShot
+                       Dim cells = StartNumberTable(f, 2.0F)
+                       Dim start As Long
+                       AddHandler Ctl(f, "Panel1").ControlAdded, Sub() nextGrid = (Now.Ticks - start) / 10000000
+                       TestEnv.CaptureMessages(Sub()
+                                                   For Each c In cells
+                                                       TestEnv.WaitFor(Function() False, 0.05)
+                                                       If c Is cells.First Then start = Now.Ticks
+                                                       TestEnv.Click(c)
+                                                   Next
+                                               End Sub)
+                       best = New DataOperator().GetBestScoreOfTable()
+                       f.Dispose()
+                   End Sub)
+        ' The time is rounded to milliseconds.
+        Assert.InRange(best, 0.3F, nextGrid + 0.0006F)
+    End Sub
+
+    <Fact>
+    Public Sub LastNumberTableOfTheRunIsScoredAndEndsTheRun()
+        Dim messages As List(Of String) = Nothing
+        Dim best As Single
+        TestEnv.Ui(Sub()
+                       LoginUser(g_EYESHOT)
+                       Dim f As New TrainForEyeShot
+                       ' A run of one grid: 0.1 min is 6 s, under the 9 s a 3×3 grid may take.
+                       Dim cells = StartNumberTable(f, 0.1F)
+                       messages = TestEnv.CaptureMessages(Sub()
+                                                              For Each c In cells
+                                                                  TestEnv.WaitFor(Function() False, 0.05)
+                                                                  TestEnv.Click(c)
+                                                              Next
+                                                          End Sub)
+                       Assert.Empty(Ctl(f, "Panel1").Controls.OfType(Of Panel)())
+                       Assert.Equal("0,1,0,0", New DataOperator().GetTrainDetail()("EyeShotCount"))
+                       best = New DataOperator().GetBestScoreOfTable()
+                       f.Dispose()
+                   End Sub)
+        Assert.InRange(best, 0.3F, 9.0F)
+        Assert.Equal(1, messages.Count)
+        Assert.EndsWith("您的最好成绩是：" & best.ToString & "秒。", messages(0))
+    End Sub
+
     <Fact>
     Public Sub CoursePickerSetsTheExercise()
         TestEnv.Ui(Sub()
