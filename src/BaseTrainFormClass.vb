@@ -194,14 +194,15 @@ Partial Public Class BaseTrainFormClass
                 ' the next.
                 If m_ArticleString <> vbNullString AndAlso m_IndexPo >= m_ArticleString.Length Then
                     m_ArticleString = GetNextArticle("短篇类", True)
-                    ' Mid is 1-based, so a new article starts at 1. Past the end, Mid returns a
-                    ' shorter or empty string.
-                    m_IndexPo = 1
+                    ' m_IndexPo counts the characters already shown, so a new article starts at 0
+                    ' and Mid, which is 1-based, takes from m_IndexPo + 1. Past the end, Mid
+                    ' returns a shorter or empty string.
+                    m_IndexPo = 0
                 End If
                 If resultstring <> vbNullString Then
                     resultstring = resultstring & vbCrLf
                 End If
-                resultstring = resultstring & Mid(m_ArticleString, m_IndexPo, m_WordNum)
+                resultstring = resultstring & Mid(m_ArticleString, m_IndexPo + 1, m_WordNum)
                 m_IndexPo += m_WordNum
             Next
             Me.Label1.Text = resultstring

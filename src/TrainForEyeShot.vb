@@ -648,15 +648,16 @@ Public Class TrainForEyeShot
         End If
         Label1.Text = ""
         If m_ArticleString <> "" Then
-            ' In this mode m_IndexPo is a 1-based Mid position, so a new article restarts at 1.
-            ' Each row consumes its width: 3 rows of 5 characters advance it by 15.
+            ' m_IndexPo counts the characters already shown, so a new article restarts at 0 and
+            ' the 1-based Mid takes from m_IndexPo + 1. Each row consumes its width: 3 rows of 5
+            ' characters advance it by 15.
             If m_IndexPo >= m_ArticleString.Length Then
                 m_ArticleString = GetNextArticle("短篇类", True)
-                m_IndexPo = 1
+                m_IndexPo = 0
             End If
         End If
         For timei = 1 To m_RowNum
-            Label1.Text = Label1.Text + Mid(m_ArticleString, m_IndexPo, SymbolMin + (m_SymbolExpressNum - 1) * m_SymbolDeltaPerRow) + vbCrLf
+            Label1.Text = Label1.Text + Mid(m_ArticleString, m_IndexPo + 1, SymbolMin + (m_SymbolExpressNum - 1) * m_SymbolDeltaPerRow) + vbCrLf
             m_IndexPo = m_IndexPo + SymbolMin + (m_SymbolExpressNum - 1) * m_SymbolDeltaPerRow
         Next
         If m_SymbolForward AndAlso m_SymbolExpressNum >= (SymbolMax - SymbolMin) / m_SymbolDeltaPerRow Then
