@@ -329,9 +329,9 @@ Partial Public Class BaseTrainFormClass
 
     Protected Overridable Sub StopTrain()
         Dim showstring As String
-        ' A count of 0 or less means the session ran its full length, so the count is saved and
-        ' the confirmation is skipped.
-        If m_TotalLoopTimesForPerTrain <= 0 Then
+        ' A count of 0 or less with no ten-jump loop under way means the session ran its full
+        ' length, so the count is saved and the confirmation is skipped.
+        If m_TotalLoopTimesForPerTrain <= 0 And f_skiptimes = 0 Then
             Dim saver As New DataOperator()
             saver.SaveTrainCount()
             GoTo Now_stop_touch
