@@ -361,6 +361,9 @@ Partial Public Class BaseTrainFormClass
     Protected m_bgimg800 As System.Drawing.Image
     Protected m_ArticleString As String
     Protected m_IndexPo As Integer
+    ' One generator for all the draws of a screen: generators made in quick succession share a
+    ' time seed and give the same numbers.
+    Protected m_Random As New Random
 
     Public windowBeginMove As Boolean
     Public mouseLastPoint As System.Drawing.Point

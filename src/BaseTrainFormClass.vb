@@ -306,7 +306,7 @@ Partial Public Class BaseTrainFormClass
         Dim curwords, resultwords As String
         Do While True
             curwords = ""
-            who = New Random().Next(0, words.Length)
+            who = m_Random.Next(0, words.Length)
             resultwords = resultwords & words.Chars(who)
             For i = 0 To who - 1
                 curwords = curwords & words.Chars(i)

@@ -405,10 +405,10 @@ Public Class TrainForEyeShot
         For timei = 0 To chartable.Length - 1
             Dim int1, int2 As Integer
             Dim temp1 As String
-            int1 = (New Random).Next(0, chartable.Length - 1)
-            int2 = (New Random).Next(0, chartable.Length - 1)
+            int1 = m_Random.Next(0, chartable.Length - 1)
+            int2 = m_Random.Next(0, chartable.Length - 1)
             Do Until int2 <> int1
-                int1 = (New Random).Next(0, chartable.Length - 1)
+                int1 = m_Random.Next(0, chartable.Length - 1)
             Loop
             temp1 = chartable(int1)
             chartable(int1) = chartable(timei)
@@ -599,10 +599,10 @@ Public Class TrainForEyeShot
         End If
         Label1.Text = ""
         For timei = 1 To m_RowNum
-            n1 = (New Random).Next(0, stringArray.Length)
-            n2 = (New Random).Next(0, stringArray.Length)
+            n1 = m_Random.Next(0, stringArray.Length)
+            n2 = m_Random.Next(0, stringArray.Length)
             Do Until n1 <> n2
-                n2 = (New Random).Next(0, stringArray.Length)
+                n2 = m_Random.Next(0, stringArray.Length)
             Loop
             For timej = 1 To SymbolMin + (m_SymbolExpressNum - 1) * m_SymbolDeltaPerRow
                 Label1.Text = Label1.Text + stringArray(n2)
