@@ -72,7 +72,9 @@ Partial Public Class BaseTrainFormClass
 
     Private Sub Piclogo_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
         PlaySoundFile("notify.wav")
+        Dim oldimg As System.Drawing.Image = Me.PicLogo.Image
         Me.PicLogo.Image = New System.Drawing.Bitmap(GetEmbeddedResource("小海豚.gif"))
+        If oldimg IsNot Nothing Then oldimg.Dispose()
         ToolTip1.SetToolTip(Me.PicLogo, "嘿！您好，我是明睿速读记忆精灵！" & vbCrLf & _
         vbCrLf & _
         "欢迎您进入明睿速读记忆训练课堂！" & vbCrLf & vbCrLf & _
@@ -80,7 +82,9 @@ Partial Public Class BaseTrainFormClass
     End Sub
 
     Private Sub Piclogo_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim oldimg As System.Drawing.Image = Me.PicLogo.Image
         Me.PicLogo.Image = New System.Drawing.Bitmap(GetEmbeddedResource("海豚精灵.png"))
+        If oldimg IsNot Nothing Then oldimg.Dispose()
     End Sub
 
     Private Sub PicLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
