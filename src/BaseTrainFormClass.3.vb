@@ -95,6 +95,7 @@ Partial Public Class BaseTrainFormClass
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim addarticleform As New AddArticleForm
         addarticleform.ShowDialog(Me)
+        addarticleform.Dispose()
         ' ShowDialog blocks, so the list reloads only after the add dialog closes.
         SetMyArticle()
     End Sub
@@ -163,9 +164,9 @@ Partial Public Class BaseTrainFormClass
                 btnIncreaseVolume.Enabled = False
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         Finally
-
+            addaudioform.Dispose()
         End Try
     End Sub
 

@@ -276,6 +276,7 @@ Public Class TrainForTest
     Private Sub PicBtScore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicBtScore.Click
         Dim viewscore As New ViewScore
         viewscore.ShowDialog(Me)
+        viewscore.Dispose()
     End Sub
 
     Private Sub PicBtScore_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicBtScore.MouseEnter
