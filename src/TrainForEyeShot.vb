@@ -12,6 +12,7 @@ Public Class TrainForEyeShot
     Dim m_TableCurStr As String
     Dim m_TableTimeFromStart As Long
     Dim m_PanelControl As Panel
+    Dim m_TableFont As Font
     Dim m_SymbolExpressNum As Integer
     Dim m_SymbolForward As Boolean = True
     Dim m_SymbolDeltaPerRow As Integer = 2
@@ -118,9 +119,8 @@ Public Class TrainForEyeShot
                         Dim deltaChar As Integer
                         Dim deltaRow As Integer
                         deltaChar = SymbolMax - m_maxwords(CBfont.SelectedIndex)
-                        ' Here the height is sized from the number of widths in a pass instead of
-                        ' m_RowNum.
-                        deltaRow = SymbolMax - SymbolMin + 1 - m_maxrows(CBfont.SelectedIndex)
+                        ' As for the symbols, the height is sized from the m_RowNum rows shown.
+                        deltaRow = m_RowNum - m_maxrows(CBfont.SelectedIndex)
                         .Width = IIf(deltaChar > 0, deltaChar * m_deltawith(CBfont.SelectedIndex), 0) + 140
                         .Height = IIf(deltaRow > 0, deltaRow * m_deltaheight(CBfont.SelectedIndex), 0) + 28
                         .Location = New Point((Panel1.Width - .Width) / 2, (Panel1.Height - .Height) / 2)
@@ -182,7 +182,9 @@ Public Class TrainForEyeShot
                 ' Once the fan is complete, the form background is reloaded before the next fan
                 ' starts from one ring.
                 If m_CurExpressNum >= ArrowMaxExpress + 1 Then
+                    Dim oldimg As Image = Me.BackgroundImage
                     Me.BackgroundImage = New Bitmap(GetEmbeddedResource(g_BgTrainForm(g_BgImgIndex)))
+                    oldimg.Dispose()
                 End If
             Case 2
             Case 3
@@ -359,6 +361,9 @@ Public Class TrainForEyeShot
         Dim tempString1 As String = ""
         m_TableCurStr = ""
         If m_PanelControl IsNot Nothing Then m_PanelControl.Dispose()
+        ' One font for the cells of a grid, disposed with the grid when the next one is built.
+        If m_TableFont IsNot Nothing Then m_TableFont.Dispose()
+        m_TableFont = New Font(Label1.Font.Name, CInt(CBfont.SelectedItem) + 3)
         m_PanelControl = New Panel
         With m_PanelControl
             .Location = New Point(0, 0)
@@ -427,7 +432,7 @@ Public Class TrainForEyeShot
                     .BorderStyle = BorderStyle.FixedSingle
                     .Tag = .Text
                     ' Cell text is three points larger than the size chosen in CBfont.
-                    .Font = New Font(Label1.Font.Name, CInt(CBfont.SelectedItem) + 3)
+                    .Font = m_TableFont
                 End With
                 m_PanelControl.Controls.Add(tempT)
                 AddHandler tempT.Click, AddressOf ClickCell
