@@ -96,6 +96,17 @@ Public Class TrainingScreenTests
                    End Sub)
     End Sub
 
+    ''' <summary>Clicks the cells in turn, 50 ms apart, calling beforeClick just before each click; returns the message box texts.</summary>
+    Private Shared Function ClickInOrder(ByVal cells As List(Of Label), Optional ByVal beforeClick As Action(Of Label) = Nothing) As List(Of String)
+        Return TestEnv.CaptureMessages(Sub()
+                                           For Each c In cells
+                                               TestEnv.WaitFor(Function() False, 0.05)
+                                               If beforeClick IsNot Nothing Then beforeClick(c)
+                                               TestEnv.Click(c)
+                                           Next
+                                       End Sub)
+    End Function
+
     <Fact>
     Public Sub NumberTableClickedInOrderFinishesTheGridAndStoresTheBestTime()
         Dim messages As List(Of String) = Nothing
@@ -110,12 +121,7 @@ Public Class TrainingScreenTests
                        Dim grid = Ctl(f, "Panel1").Controls.OfType(Of Panel)().Single()
                        Dim cells = grid.Controls.OfType(Of Label)().OrderBy(Function(c) CInt(c.Text)).ToList()
                        Assert.Equal(9, cells.Count)
-                       messages = TestEnv.CaptureMessages(Sub()
-                                                              For Each c In cells
-                                                                  TestEnv.WaitFor(Function() False, 0.05)
-                                                                  TestEnv.Click(c)
-                                                              Next
-                                                          End Sub)
+                       messages = ClickInOrder(cells)
                        Assert.True(grid.IsDisposed)
                        best = New DataOperator().GetBestScoreOfTable()
                        f.Dispose()
@@ -144,13 +150,7 @@ Public Class TrainingScreenTests
                        Dim cells = StartNumberTable(f, 2.0F)
                        Dim start As Long
                        AddHandler Ctl(f, "Panel1").ControlAdded, Sub() nextGrid = (Now.Ticks - start) / 10000000
-                       TestEnv.CaptureMessages(Sub()
-                                                   For Each c In cells
-                                                       TestEnv.WaitFor(Function() False, 0.05)
-                                                       If c Is cells.First Then start = Now.Ticks
-                                                       TestEnv.Click(c)
-                                                   Next
-                                               End Sub)
+                       ClickInOrder(cells, Sub(c) If c Is cells.First Then start = Now.Ticks)
                        best = New DataOperator().GetBestScoreOfTable()
                        f.Dispose()
                    End Sub)
@@ -167,12 +167,7 @@ Public Class TrainingScreenTests
                        Dim f As New TrainForEyeShot
                        ' A run of one grid: 0.1 min is 6 s, under the 9 s a 3×3 grid may take.
                        Dim cells = StartNumberTable(f, 0.1F)
-                       messages = TestEnv.CaptureMessages(Sub()
-                                                              For Each c In cells
-                                                                  TestEnv.WaitFor(Function() False, 0.05)
-                                                                  TestEnv.Click(c)
-                                                              Next
-                                                          End Sub)
+                       messages = ClickInOrder(cells)
                        Assert.Empty(Ctl(f, "Panel1").Controls.OfType(Of Panel)())
                        Assert.Equal("0,1,0,0", New DataOperator().GetTrainDetail()("EyeShotCount"))
                        best = New DataOperator().GetBestScoreOfTable()
