@@ -31,6 +31,7 @@ Public Class TrainingScreenTests
     <Fact>
     Public Sub SongListShowsBareFileNames()
         Dim song = Path.Combine(Application.StartupPath, "songs", "c.mid")
+        Directory.CreateDirectory(Path.GetDirectoryName(song))
         File.WriteAllBytes(song, New Byte(7999) {})
         Try
             TestEnv.Ui(Sub()
