@@ -77,7 +77,7 @@ Public Class AddArticleForm
 #Region "窗体事件处理"
 
   '窗体加载时，把自选文章的信息添加到列表框中
-  Private Sub UCiteminfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub AddArticleForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     ' Fixing both limits to the current size keeps the dialog from being resized.
     Me.MaximumSize = Me.Size
@@ -302,12 +302,12 @@ Public Class AddArticleForm
 #Region "导入导出文章"
 
   '备份所有文章
-  Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BTbackup.Click
+  Private Sub BTbackup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BTbackup.Click
     BackUp()
   End Sub
 
   '批量导入文章
-  Private Sub Button2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+  Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
     ' Demo accounts cannot batch import and must add articles one at a time.
     If UserInfoModule.IsDemo() Then
       MessageBox.Show("抱歉，DEMO试用帐号不能使用该操作！请使用""添加文章""操作。", "功能受限", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -40,7 +40,7 @@ Partial Public Class BaseTrainFormClass
     Friend WithEvents CBmyarticlelist As System.Windows.Forms.ComboBox
     Friend WithEvents CBmyarticle As System.Windows.Forms.CheckBox
     Protected WithEvents CBbgimg As System.Windows.Forms.ComboBox
-    Friend WithEvents btnPlusVolume As System.Windows.Forms.Button
+    Friend WithEvents btnDecreaseVolume As System.Windows.Forms.Button
     Friend WithEvents btnIncreaseVolume As System.Windows.Forms.Button
 
 
@@ -233,7 +233,7 @@ Partial Public Class BaseTrainFormClass
         If CBbgaudio.Checked Then
             SetVolumeBtnStatus()
         Else
-            Me.btnPlusVolume.Enabled = False
+            Me.btnDecreaseVolume.Enabled = False
             Me.btnIncreaseVolume.Enabled = False
         End If
 

@@ -81,7 +81,7 @@ Partial Public Class BaseTrainFormClass
         Me.GRBsetup = New System.Windows.Forms.GroupBox()
         Me.CBbgaudio = New System.Windows.Forms.CheckBox()
         Me.CBaudiolist = New System.Windows.Forms.ComboBox()
-        Me.btnPlusVolume = New System.Windows.Forms.Button()
+        Me.btnDecreaseVolume = New System.Windows.Forms.Button()
         Me.btnIncreaseVolume = New System.Windows.Forms.Button()
         Me.CBmyarticle = New System.Windows.Forms.CheckBox()
         Me.CBmyarticlelist = New System.Windows.Forms.ComboBox()
@@ -246,7 +246,7 @@ Partial Public Class BaseTrainFormClass
         Me.GRBsetup.BackColor = System.Drawing.Color.Transparent
         Me.GRBsetup.Controls.Add(Me.CBbgaudio)
         Me.GRBsetup.Controls.Add(Me.CBaudiolist)
-        Me.GRBsetup.Controls.Add(Me.btnPlusVolume)
+        Me.GRBsetup.Controls.Add(Me.btnDecreaseVolume)
         Me.GRBsetup.Controls.Add(Me.btnIncreaseVolume)
         Me.GRBsetup.Controls.Add(Me.CBmyarticle)
         Me.GRBsetup.Controls.Add(Me.CBmyarticlelist)
@@ -274,15 +274,15 @@ Partial Public Class BaseTrainFormClass
         Me.CBaudiolist.Size = New System.Drawing.Size(180, 20)
         Me.CBaudiolist.TabIndex = 1
         '
-        'btnPlusVolume
+        'btnDecreaseVolume
         '
-        Me.btnPlusVolume.ForeColor = System.Drawing.Color.Black
-        Me.btnPlusVolume.Location = New System.Drawing.Point(10, 72)
-        Me.btnPlusVolume.Name = "btnPlusVolume"
-        Me.btnPlusVolume.Size = New System.Drawing.Size(86, 24)
-        Me.btnPlusVolume.TabIndex = 2
-        Me.btnPlusVolume.Text = "音量－"
-        Me.ToolTip1.SetToolTip(Me.btnPlusVolume, "减小背景音乐音量")
+        Me.btnDecreaseVolume.ForeColor = System.Drawing.Color.Black
+        Me.btnDecreaseVolume.Location = New System.Drawing.Point(10, 72)
+        Me.btnDecreaseVolume.Name = "btnDecreaseVolume"
+        Me.btnDecreaseVolume.Size = New System.Drawing.Size(86, 24)
+        Me.btnDecreaseVolume.TabIndex = 2
+        Me.btnDecreaseVolume.Text = "音量－"
+        Me.ToolTip1.SetToolTip(Me.btnDecreaseVolume, "减小背景音乐音量")
         '
         'btnIncreaseVolume
         '
@@ -704,7 +704,7 @@ Partial Public Class BaseTrainFormClass
         '
         '事件处理
         '
-        AddHandler Me.DoubleClick, AddressOf IndexForm_DoubleClick
+        AddHandler Me.DoubleClick, AddressOf BaseTrainFormClass_DoubleClick
         AddHandler Me.Activated, AddressOf Form_Activated
         AddHandler Me.Deactivate, AddressOf BaseTrainFormClass_Deactivate
         AddHandler Me.MouseDown, AddressOf BaseTrainFormClass_MouseDown
@@ -761,7 +761,7 @@ Partial Public Class BaseTrainFormClass
         AddHandler Me.CBbgaudio.Click, AddressOf CBbgaudio_Click
         AddHandler Me.CBaudiolist.SelectedIndexChanged, AddressOf CBaudiolist_SelectedIndexChanged
         AddHandler Me.CBaudiolist.Click, AddressOf CBaudiolist_Click
-        AddHandler Me.btnPlusVolume.Click, AddressOf Button1_Click
+        AddHandler Me.btnDecreaseVolume.Click, AddressOf btnDecreaseVolume_Click
         AddHandler Me.btnIncreaseVolume.Click, AddressOf btnIncreaseVolume_Click
         AddHandler Me.MenuItem1.Click, AddressOf MenuItem1_Click
         AddHandler Me.MenuItem2.Click, AddressOf MenuItem2_Click

@@ -160,7 +160,7 @@ Partial Public Class BaseTrainFormClass
             If CBbgaudio.Checked Then
                 SetVolumeBtnStatus()
             Else
-                btnPlusVolume.Enabled = False
+                btnDecreaseVolume.Enabled = False
                 btnIncreaseVolume.Enabled = False
             End If
         Catch ex As Exception
@@ -176,7 +176,7 @@ Partial Public Class BaseTrainFormClass
             MessageBox.Show("你没有可用的背景音乐，请点击右下角海豚精灵，按提示添加背景音乐！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             CBbgaudio.Checked = False
             btnIncreaseVolume.Enabled = False
-            btnPlusVolume.Enabled = False
+            btnDecreaseVolume.Enabled = False
             g_IndexForm.Timer1.Enabled = False
             g_IndexForm.Timer1.Stop()
         Else
@@ -194,7 +194,7 @@ Partial Public Class BaseTrainFormClass
                 ' restarting it. The index form's timer keeps running.
                 g_MusicPlayer.Pause()
                 btnIncreaseVolume.Enabled = False
-                btnPlusVolume.Enabled = False
+                btnDecreaseVolume.Enabled = False
                 g_IndexForm.Timer1.Enabled = True
                 g_IndexForm.Timer1.Start()
             End If
@@ -324,7 +324,7 @@ Partial Public Class BaseTrainFormClass
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDecreaseVolume_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         g_MusicPlayer.SetVolume(g_MusicPlayer.GetVolume - 100)
         SetVolumeBtnStatus()
@@ -334,26 +334,26 @@ Partial Public Class BaseTrainFormClass
         Dim iCurrentVolumeValue As Object
         iCurrentVolumeValue = g_MusicPlayer.GetVolume
         ' Both buttons are on strictly between 100 and 1000. At 100 or below only
-        ' btnIncreaseVolume stays on, and at 1000 or above only btnPlusVolume does. With steps of
+        ' btnIncreaseVolume stays on, and at 1000 or above only btnDecreaseVolume does. With steps of
         ' 100, nine steps take 1000 down to 100.
         If iCurrentVolumeValue <= 100 Then
-            Me.btnPlusVolume.Enabled = False
+            Me.btnDecreaseVolume.Enabled = False
             Me.btnIncreaseVolume.Enabled = True
         Else
             If iCurrentVolumeValue >= 1000 Then
-                Me.btnPlusVolume.Enabled = True
+                Me.btnDecreaseVolume.Enabled = True
                 Me.btnIncreaseVolume.Enabled = False
             Else
-                Me.btnPlusVolume.Enabled = True
+                Me.btnDecreaseVolume.Enabled = True
                 Me.btnIncreaseVolume.Enabled = True
             End If
         End If
         ' Focus moves to the button still enabled so it does not stay on one just disabled.
-        If Me.btnPlusVolume.Enabled = False Then
+        If Me.btnDecreaseVolume.Enabled = False Then
             Me.btnIncreaseVolume.Focus()
         End If
         If Me.btnIncreaseVolume.Enabled = False Then
-            Me.btnPlusVolume.Focus()
+            Me.btnDecreaseVolume.Focus()
         End If
     End Sub
 

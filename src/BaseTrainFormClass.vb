@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 
 Partial Public Class BaseTrainFormClass
     Inherits System.Windows.Forms.Form
-    Private Sub IndexForm_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BaseTrainFormClass_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Background cycling is ignored while a session runs. Mod wraps from the last image back
         ' to the first.
         If m_ButtonText <> "停止" Then

@@ -15,7 +15,7 @@ Partial Public Class TrainBrief
         Return MyBase.ShowDialog(owner)
     End Function
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TrainBrief_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Both limits equal the size at load, so the window cannot be resized.
         Me.MaximumSize = Me.Size
         Me.MinimumSize = Me.Size

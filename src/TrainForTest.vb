@@ -214,7 +214,7 @@ Public Class TrainForTest
             ShowQuestionForm()
         End If
     End Sub
-    Private Sub BTarticle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicBTarticle.Click
+    Private Sub PicBTarticle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicBTarticle.Click
         Dim mycmd As New OleDb.OleDbCommand("select content from Article where UserID=? and ID=?", UserInfoModule.g_Conn)
         ' Concatenating "" turns a Nothing user ID into an empty string.
         mycmd.Parameters.AddWithValue("@UserID", UserInfoModule.g_UserID & "")

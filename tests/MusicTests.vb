@@ -70,16 +70,16 @@ Public Class MusicTests
         TestEnv.Ui(Sub()
                        Dim frmIndex = ShowIndexWithSongs()
                        Dim frm As New BaseTrainFormClass
-                       TestEnv.Click(frm.btnPlusVolume)
-                       TestEnv.Click(frm.btnPlusVolume)
+                       TestEnv.Click(frm.btnDecreaseVolume)
+                       TestEnv.Click(frm.btnDecreaseVolume)
                        Assert.Equal(100, g_MusicPlayer.GetVolume)
-                       Assert.False(frm.btnPlusVolume.Enabled)
+                       Assert.False(frm.btnDecreaseVolume.Enabled)
                        Assert.True(frm.btnIncreaseVolume.Enabled)
                        For i = 1 To 9
                            TestEnv.Click(frm.btnIncreaseVolume)
                        Next
                        Assert.Equal(1000, g_MusicPlayer.GetVolume)
-                       Assert.True(frm.btnPlusVolume.Enabled)
+                       Assert.True(frm.btnDecreaseVolume.Enabled)
                        Assert.False(frm.btnIncreaseVolume.Enabled)
                        frm.Dispose()
                        frmIndex.Dispose()
