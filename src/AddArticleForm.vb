@@ -324,11 +324,11 @@ Public Class AddArticleForm
         .FileName = ""
         If .ShowDialog(Me) = DialogResult.OK AndAlso .FileNames.Length > 0 Then
           Dim fileName As String, allName As String
-          Dim iIsSplitArticle As Long = IsSplitArticle()
+          Dim iSplitSize As Long = AskSplitSize()
           ' A split size of 0 imports each file whole, and sizes from 1 to 199 are rejected. For
           ' example, a 450-character file with size 200 becomes three articles of 200, 200 and 50
           ' characters, named name_1, name_2 and name_3.
-          If iIsSplitArticle > 0 And iIsSplitArticle < 200 Then
+          If iSplitSize > 0 And iSplitSize < 200 Then
             MessageBox.Show("拆分字数应当大于200！拆分失败！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
           End If
@@ -349,7 +349,7 @@ Public Class AddArticleForm
             Dim tempIndex As Long
             ' A file no longer than the split size is imported as one article under its plain
             ' name.
-            If iIsSplitArticle > 0 AndAlso iIsSplitArticle < fileText.Length Then
+            If iSplitSize > 0 AndAlso iSplitSize < fileText.Length Then
               tempIndex = 1
               Dim i As Integer = 0
               ' k counts articles created, not files. For example, two files where one splits into
@@ -361,8 +361,8 @@ Public Class AddArticleForm
                 k += 1
                 ' Mid is 1-based and returns fewer characters at the end, so the last part holds
                 ' the remainder.
-                Dim substring As String = Mid(fileText, tempIndex, iIsSplitArticle)
-                tempIndex += iIsSplitArticle
+                Dim substring As String = Mid(fileText, tempIndex, iSplitSize)
+                tempIndex += iSplitSize
                 Dim objDataOpr As New DataOperator
                 If Not objDataOpr.SaveNewUserArticle(fileName & "_" & i.ToString, substring) Then
                   MessageBox.Show("文章导入失败！请重新导入！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -395,7 +395,7 @@ Public Class AddArticleForm
     End Try
   End Sub
 
-  Private Function IsSplitArticle() As Long
+  Private Function AskSplitSize() As Long
     Dim dlg As New SplitArticleForm
     dlg.ShowDialog(Me)
     Return dlg.GetSplitSize

@@ -138,7 +138,7 @@ Partial Public Class BaseTrainFormClass
             g_IndexForm.Timer1.Enabled = False
             g_MusicPlayer.StopPlayer()
             addaudioform.ShowDialog(Me)
-            g_IndexForm.GetWMAfileName()
+            g_IndexForm.GetSongFileNames()
             CBaudiolist.Items.Clear()
             If g_IndexForm.songs Is Nothing Then
                 CBbgaudio.Checked = False

@@ -106,7 +106,7 @@ Partial Public Class BaseTrainFormClass
         Dim curcmd As OleDbCommand = New OleDbCommand()
         Dim newrd As OleDbDataReader
         Dim result As String
-        Dim effecttable As Integer
+        Dim minusedtimes As Integer
         curcmd.Connection = g_Conn
 
         If g_CurrentTrainName <> "水平测试" And g_UseMyArticleFlag = True Then
@@ -133,8 +133,8 @@ Partial Public Class BaseTrainFormClass
                 .Parameters.AddWithValue("@UserID", g_UserID)
 
                 ' 取得所有使用次数最少的文本篇数据
-                effecttable = CInt(.ExecuteScalar())
-                .CommandText = "select count(*) from Article where Category=? and UserID=? and UsedTimes=" & effecttable.ToString()
+                minusedtimes = CInt(.ExecuteScalar())
+                .CommandText = "select count(*) from Article where Category=? and UserID=? and UsedTimes=" & minusedtimes.ToString()
                 ' 随机在这些文本中取出一篇
                 Dim randow As Integer
                 ' Next excludes its upper bound, so this yields a row number from 1 to the count.
@@ -142,7 +142,7 @@ Partial Public Class BaseTrainFormClass
                 Dim currow As Integer = 0
 
                 ' 取出文本
-                .CommandText = "select content,ID from Article where Category=? and UserID=? and UsedTimes=" & effecttable.ToString()
+                .CommandText = "select content,ID from Article where Category=? and UserID=? and UsedTimes=" & minusedtimes.ToString()
                 newrd = curcmd.ExecuteReader()
 
                 While newrd.Read()
@@ -155,13 +155,11 @@ Partial Public Class BaseTrainFormClass
                 End While
                 ' 给状态进行变迁
                 newrd.Close()
-                With curcmd
-                    ' This reuses the Category and UserID parameters added above, which are in the
-                    ' same marker order here. Raising UsedTimes moves this article out of the
-                    ' least-used set, so articles are picked in rotation.
-                    .CommandText = "update Article set UsedTimes=UsedTimes + 1 where Category=? and ID=" & g_ArticleID.ToString() & " and UserID=?"
-                    .ExecuteNonQuery()
-                End With
+                ' This reuses the Category and UserID parameters added above, which are in the
+                ' same marker order here. Raising UsedTimes moves this article out of the
+                ' least-used set, so articles are picked in rotation.
+                .CommandText = "update Article set UsedTimes=UsedTimes + 1 where Category=? and ID=" & g_ArticleID.ToString() & " and UserID=?"
+                .ExecuteNonQuery()
             End With
         End If
         curcmd.Dispose()
@@ -251,12 +249,10 @@ Partial Public Class BaseTrainFormClass
                         Case "停止"
                             PicBTstart.Image = New Bitmap(GetEmbeddedResource("停止a.png"))
                     End Select
-                    Exit Select
                 Case Else
                     ' Moving to another lesson always resets the button to start.
                     m_ButtonText = "开始训练"
                     PicBTstart.Image = New Bitmap(GetEmbeddedResource("开始练习a.png"))
-                    Exit Select
             End Select
         End If
         If g_CurrentClassNum > 1 And g_CurrentClassNum < namearray.Length Then

@@ -135,7 +135,7 @@ Public Class DataOperator
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub SaveTrainCount()
-        Dim cnt As Integer = g_CurrentClassNum
+        Dim classnum As Integer = g_CurrentClassNum
         Dim j As Integer
         Dim row As DataRow = GetTrainDetail()
         Dim cmd As New OleDbCommand
@@ -147,12 +147,12 @@ Public Class DataOperator
             Case "焦点移动"
                 If Not IsDBNull(row("FocusMoveCount")) AndAlso row("FocusMoveCount") <> "" Then
                     arr = Split(row("FocusMoveCount"), ",")
-                    arr(cnt - 1) = (CType(arr(cnt - 1), Integer) + 1).ToString
+                    arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
                 Else
                     ReDim arr(UBound(FocusMoveClass))
-                    arr(cnt - 1) = "1"
+                    arr(classnum - 1) = "1"
                     For j = 0 To UBound(arr)
-                        If j <> cnt - 1 Then arr(j) = "0"
+                        If j <> classnum - 1 Then arr(j) = "0"
                     Next
                 End If
                 newstr = Join(arr, ",")
@@ -160,12 +160,12 @@ Public Class DataOperator
             Case "视幅扩展"
                 If Not IsDBNull(row("EyeShotCount")) AndAlso row("EyeShotCount") <> "" Then
                     arr = Split(row("EyeShotCount"), ",")
-                    arr(cnt - 1) = (CType(arr(cnt - 1), Integer) + 1).ToString
+                    arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
                 Else
                     ReDim arr(UBound(EyeShotClass))
-                    arr(cnt - 1) = "1"
+                    arr(classnum - 1) = "1"
                     For j = 0 To UBound(arr)
-                        If j <> cnt - 1 Then arr(j) = "0"
+                        If j <> classnum - 1 Then arr(j) = "0"
                     Next
                 End If
                 newstr = Join(arr, ",")
@@ -173,12 +173,12 @@ Public Class DataOperator
             Case "速读实战"
                 If Not IsDBNull(row("WholeFeelCount")) AndAlso row("WholeFeelCount") <> "" Then
                     arr = Split(row("WholeFeelCount"), ",")
-                    arr(cnt - 1) = (CType(arr(cnt - 1), Integer) + 1).ToString
+                    arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
                 Else
                     ReDim arr(UBound(WholeFeelingClass))
-                    arr(cnt - 1) = "1"
+                    arr(classnum - 1) = "1"
                     For j = 0 To UBound(arr)
-                        If j <> cnt - 1 Then arr(j) = "0"
+                        If j <> classnum - 1 Then arr(j) = "0"
                     Next
                 End If
                 newstr = Join(arr, ",")
@@ -186,12 +186,12 @@ Public Class DataOperator
             Case "水平测试"
                 If Not IsDBNull(row("ReadTestCount")) AndAlso row("ReadTestCount") <> "" Then
                     arr = Split(row("ReadTestCount"), ",")
-                    arr(cnt - 1) = (CType(arr(cnt - 1), Integer) + 1).ToString
+                    arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
                 Else
                     ReDim arr(UBound(ReadTestClass))
-                    arr(cnt - 1) = "1"
+                    arr(classnum - 1) = "1"
                     For j = 0 To UBound(arr)
-                        If j <> cnt - 1 Then arr(j) = "0"
+                        If j <> classnum - 1 Then arr(j) = "0"
                     Next
                 End If
                 newstr = Join(arr, ",")

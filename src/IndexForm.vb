@@ -17,7 +17,7 @@ Public Class IndexForm
     Dim bgimg1024 As Image = New Bitmap(GetEmbeddedResource(g_BgIndexForm(g_BgImgIndex)))
     Dim bgimg800 As Image
     Dim m_CurrentSize As Size
-    Dim kk As Integer = 0
+    Dim m_BgCycleIndex As Integer = 0
     Dim m_lastnode As TreeNode
 
     ''' <summary>
@@ -85,7 +85,7 @@ Public Class IndexForm
     Public songindex As Integer = 0
 
     '获得存放于songs目录下面的所有音乐文件
-    Public Sub GetWMAfileName()
+    Public Sub GetSongFileNames()
         ' Each call rebuilds the list from scratch. If nothing matches, songs ends as Nothing, not
         ' as an empty array.
         songs = Nothing
@@ -156,7 +156,7 @@ Public Class IndexForm
             '先实例化
             g_MusicPlayer = New MusicPlayer(Me.Handle)
             '再查找歌曲文件
-            GetWMAfileName()
+            GetSongFileNames()
             ' songs stays Nothing when no music file was found. In that case nothing plays and
             ' Timer1 stays off, so Timer1_Tick never sees an empty list.
             If songs IsNot Nothing Then
@@ -226,20 +226,20 @@ Public Class IndexForm
 
     '显示登录窗体
     Private Sub ShowLogin00(ByVal valForm As Integer)
-        Dim aaaa As Boolean
+        Dim loggedIn As Boolean
         If g_UserID = "" Then
-            aaaa = False
+            loggedIn = False
             Dim frmLogin As New LoginForm
             ' This route continues only when the dialog returns Yes or a user ID already exists.
             If frmLogin.ShowDialog() = DialogResult.Yes Then
-                aaaa = True
+                loggedIn = True
                 frmLogin.Hide()
                 frmLogin.Dispose()
             End If
         Else
-            aaaa = True
+            loggedIn = True
         End If
-        If aaaa = True Then
+        If loggedIn = True Then
             If valForm = 0 Then
                 g_ReadMainForm.Show()
             Else
@@ -459,13 +459,13 @@ Public Class IndexForm
 
     '双击背景换背景
     Private Sub IndexForm_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
-        ' kk cycles the background on each double-click and restarts at 0 when it reaches the
-        ' limit.
-        kk = kk + 1
-        If kk >= g_BgTrainForm.Length Then
-            kk = 0
+        ' m_BgCycleIndex cycles the background on each double-click and restarts at 0 when it
+        ' reaches the limit.
+        m_BgCycleIndex = m_BgCycleIndex + 1
+        If m_BgCycleIndex >= g_BgIndexForm.Length Then
+            m_BgCycleIndex = 0
         End If
-        bgimg1024 = New Bitmap(GetEmbeddedResource(g_BgIndexForm(kk)))
+        bgimg1024 = New Bitmap(GetEmbeddedResource(g_BgIndexForm(m_BgCycleIndex)))
         Dim myGraphic As Graphics
         ' The same width test as in IndexForm_Load applies here, and narrow screens get a copy
         ' scaled to 800×600.
@@ -525,10 +525,10 @@ Public Class IndexForm
 
         Dim i As Integer
         For i = 0 To UBound(valTitle)
-            Dim title() As String = valTitle(i).Split("|")
-            Dim x As TreeNode = tn.Nodes.Add(title(0))
-            If title.Length > 1 Then
-                x.Tag = title(1)
+            Dim parts() As String = valTitle(i).Split("|")
+            Dim x As TreeNode = tn.Nodes.Add(parts(0))
+            If parts.Length > 1 Then
+                x.Tag = parts(1)
             Else
                 x.Tag = ""
             End If

@@ -26,7 +26,7 @@ Partial Public Class ReadMainForm
     ''' </summary>
     Dim m_CurrentSize As System.Drawing.Size
 
-    Dim kk As Integer = 0   '双击背景图片时使用
+    Dim m_BgCycleIndex As Integer = 0   '双击背景图片时使用
 #End Region
 
     Private Sub ReadMainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -98,14 +98,14 @@ Partial Public Class ReadMainForm
 
     '双击换背景图片事件
     Private Sub Form_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
-        kk = kk + 1
-        ' kk wraps back to 0 once it reaches g_BgTrainForm.Length. kk starts at 0 whatever
-        ' g_BgImgIndex is, so the first double-click always loads entry 1.
-        If kk >= g_BgTrainForm.Length Then
-            kk = 0
+        m_BgCycleIndex = m_BgCycleIndex + 1
+        ' m_BgCycleIndex wraps back to 0 once it reaches g_BgReadMainForm.Length. It starts at 0
+        ' whatever g_BgImgIndex is, so the first double-click always loads entry 1.
+        If m_BgCycleIndex >= g_BgReadMainForm.Length Then
+            m_BgCycleIndex = 0
         End If
 
-        bgimg1024 = New System.Drawing.Bitmap(GetEmbeddedResource(g_BgReadMainForm(kk)))
+        bgimg1024 = New System.Drawing.Bitmap(GetEmbeddedResource(g_BgReadMainForm(m_BgCycleIndex)))
 
         Dim rec As Rectangle = Screen.PrimaryScreen.Bounds
         ' The width test is repeated here so that a new background matches the layout Load picked.

@@ -16,7 +16,7 @@ Public Class TrainForEyeShot
     Dim m_SymbolExpressNum As Integer
     Dim m_SymbolForward As Boolean = True
     Dim m_SymbolDeltaPerRow As Integer = 2
-    Dim m_EyeShotTimerInterval As System.DateTime
+    Dim m_EyeShotStartTime As System.DateTime
     Dim m_TableBeginFlag As Boolean
 #End Region
 #Region "窗体初始化"
@@ -66,7 +66,7 @@ Public Class TrainForEyeShot
                     skiptimer.Interval = m_EyeJump
                     skiptimer.Enabled = True
                     skiptimer.Start()
-                    m_EyeShotTimerInterval = Now()
+                    m_EyeShotStartTime = Now()
 #End Region
 #Region "Table"
                 Case 2
@@ -357,8 +357,8 @@ Public Class TrainForEyeShot
         Dim chartable(TableSize ^ 2 - 1) As String
         Dim timei, timej As Integer
         Dim Index As Integer = 0
-        Dim randomcharstr As String
-        Dim tempString1 As String = ""
+        Dim articlecharstr As String
+        Dim tempCorrectStr As String = ""
         m_TableCurStr = ""
         If m_PanelControl IsNot Nothing Then m_PanelControl.Dispose()
         ' One font for the cells of a grid, disposed with the grid when the next one is built.
@@ -375,8 +375,8 @@ Public Class TrainForEyeShot
         Select Case g_CurrentClassNum
             Case 2
                 For timei = 1 To TableSize ^ 2
-                    If tempString1 <> "" Then tempString1 = tempString1 + "^"
-                    tempString1 = tempString1 + timei.ToString
+                    If tempCorrectStr <> "" Then tempCorrectStr = tempCorrectStr + "^"
+                    tempCorrectStr = tempCorrectStr + timei.ToString
                     chartable(timei - 1) = timei.ToString
                 Next
             Case 3
@@ -386,17 +386,17 @@ Public Class TrainForEyeShot
                         m_IndexPo = 0
                     End If
                 End If
-                randomcharstr = DoWithArticleStr()
-                For timei = 1 To randomcharstr.Length
-                    chartable(timei - 1) = Mid(randomcharstr, timei, 1)
+                articlecharstr = DoWithArticleStr()
+                For timei = 1 To articlecharstr.Length
+                    chartable(timei - 1) = Mid(articlecharstr, timei, 1)
                 Next
-                For timei = 1 To randomcharstr.Length
-                    If tempString1 <> "" Then tempString1 = tempString1 + "^"
-                    tempString1 = tempString1 + Mid(randomcharstr, timei, 1)
+                For timei = 1 To articlecharstr.Length
+                    If tempCorrectStr <> "" Then tempCorrectStr = tempCorrectStr + "^"
+                    tempCorrectStr = tempCorrectStr + Mid(articlecharstr, timei, 1)
                 Next
                 Dim ttLabel As New Label
                 With ttLabel
-                    .Text = randomcharstr
+                    .Text = articlecharstr
                     .AutoSize = True
                     .TextAlign = System.Drawing.ContentAlignment.BottomLeft
                     .BackColor = Panel1.BackColor
@@ -439,7 +439,7 @@ Public Class TrainForEyeShot
                 Index = Index + 1
             Next
         Next
-        Return "^" & tempString1 & "^"
+        Return "^" & tempCorrectStr & "^"
     End Function
     ''' <summary>
     ''' Takes TableSize² characters that start just after the next "。，！？" at or after m_IndexPo. Mid
@@ -526,7 +526,7 @@ Public Class TrainForEyeShot
             m_CurExpressNum = 0
             ' CompareTo < 0 means the run started more than m_TrainCycle minutes ago, so the cycle
             ' ends on time even if frames remain.
-            If m_TotalLoopTimesForPerTrain <= 0 Or m_EyeShotTimerInterval.AddMinutes(m_TrainCycle).CompareTo(Now()) < 0 Then
+            If m_TotalLoopTimesForPerTrain <= 0 Or m_EyeShotStartTime.AddMinutes(m_TrainCycle).CompareTo(Now()) < 0 Then
                 m_TotalLoopTimesForPerTrain = 0
                 StopTrain()
                 Exit Sub

@@ -520,7 +520,7 @@ Module UserInfoModule
         Dim tmpDO As New DataOperator
         Dim tmpTrainName As String
         Dim tmpTrainNum As Integer
-        Dim tmpactrow As DataRow = tmpDO.GetTrainDetail()
+        Dim tmpDetailRow As DataRow = tmpDO.GetTrainDetail()
         Dim fieldidx As Integer
 
         ' The count field holds one comma-separated count for each class, and g_CurrentClassNum
@@ -528,9 +528,9 @@ Module UserInfoModule
         fieldidx = g_CurrentClassNum - 1
         tmpTrainName = classname(fieldidx)
         ' A null or empty count field means no warning, and the exercise goes on.
-        If Not IsDBNull(tmpactrow(countfield)) Then
-            If tmpactrow(countfield) <> "" Then
-                tmpTrainNum = Split(tmpactrow(countfield), ",")(fieldidx)
+        If Not IsDBNull(tmpDetailRow(countfield)) Then
+            If tmpDetailRow(countfield) <> "" Then
+                tmpTrainNum = Split(tmpDetailRow(countfield), ",")(fieldidx)
                 If tmpTrainNum >= 3 Then
                     ' No is the default button, so pressing Enter stops the repeat.
                     If MessageBox.Show("本练习""" + tmpTrainName + """您已经训练了 " + tmpTrainNum.ToString + " 次，" + _

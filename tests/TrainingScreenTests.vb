@@ -36,7 +36,7 @@ Public Class TrainingScreenTests
         Try
             TestEnv.Ui(Sub()
                            LoginUser(g_FOCUSMOVE)
-                           g_IndexForm.GetWMAfileName()
+                           g_IndexForm.GetSongFileNames()
                            Dim f As New TrainForFocusMove
                            f.Show()
                            Assert.Equal("c.mid", Assert.Single(CType(Ctl(f, "CBaudiolist"), ComboBox).Items))
@@ -44,7 +44,7 @@ Public Class TrainingScreenTests
                        End Sub)
         Finally
             File.Delete(song)
-            TestEnv.Ui(Sub() g_IndexForm.GetWMAfileName())
+            TestEnv.Ui(Sub() g_IndexForm.GetSongFileNames())
         End Try
     End Sub
 
