@@ -378,7 +378,7 @@ Partial Public Class BaseTrainFormClass
         PlaySoundFile("button.wav")
         ' The course named 水平测试 uses the horizontal and vertical test images on the back and next
         ' buttons.
-        If g_CurrentTrainName = "水平测试" Then
+        If g_CurrentTrainName = g_READTEST Then
             PicBTnext.Image = New Bitmap(GetEmbeddedResource("纵向测试b.png"))
         Else
             PicBTnext.Image = New Bitmap(GetEmbeddedResource("下一练习b.png"))
@@ -386,7 +386,7 @@ Partial Public Class BaseTrainFormClass
     End Sub
 
     Private Sub PicBTnext_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        If g_CurrentTrainName = "水平测试" Then
+        If g_CurrentTrainName = g_READTEST Then
             PicBTnext.Image = New Bitmap(GetEmbeddedResource("纵向测试a.png"))
         Else
             PicBTnext.Image = New Bitmap(GetEmbeddedResource("下一练习a.png"))
@@ -410,7 +410,7 @@ Partial Public Class BaseTrainFormClass
 #Region "上一练习按钮处理"
     Private Sub PicBTback_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
         PlaySoundFile("button.wav")
-        If g_CurrentTrainName = "水平测试" Then
+        If g_CurrentTrainName = g_READTEST Then
             PicBTback.Image = New Bitmap(GetEmbeddedResource("横向测试b.png"))
         Else
             PicBTback.Image = New Bitmap(GetEmbeddedResource("上一练习b.png"))
@@ -418,7 +418,7 @@ Partial Public Class BaseTrainFormClass
     End Sub
 
     Private Sub PicBTback_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        If g_CurrentTrainName = "水平测试" Then
+        If g_CurrentTrainName = g_READTEST Then
             PicBTback.Image = New Bitmap(GetEmbeddedResource("横向测试a.png"))
         Else
             PicBTback.Image = New Bitmap(GetEmbeddedResource("上一练习a.png"))

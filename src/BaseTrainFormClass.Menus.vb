@@ -273,7 +273,7 @@ Partial Public Class BaseTrainFormClass
 
     '视幅训练
     Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        g_CurrentTrainName = "视幅扩展"
+        g_CurrentTrainName = g_EYESHOT
         Dim ObjDo As New DataOperator
         ' The exercise opens and this window is disposed only when CheckArticleUesedTimes returns
         ' exactly 1. Otherwise only g_CurrentTrainName has changed.
@@ -288,7 +288,7 @@ Partial Public Class BaseTrainFormClass
 
     '焦点移动
     Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        g_CurrentTrainName = "焦点移动"
+        g_CurrentTrainName = g_FOCUSMOVE
         Dim ObjDO As New DataOperator
         If ObjDO.CheckArticleUesedTimes("短篇类") = 1 Then
             Dim trainforfocusmove As New TrainForFocusMove
@@ -301,7 +301,7 @@ Partial Public Class BaseTrainFormClass
 
     '速度实战
     Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        g_CurrentTrainName = "速读实战"
+        g_CurrentTrainName = g_WHOLEFEELING
         Dim ObjDo As New DataOperator
         If ObjDo.CheckArticleUesedTimes("阅读类") = 1 Then
             Dim TrainForWholefeeling As New TrainForWholeFeeling
@@ -317,7 +317,7 @@ Partial Public Class BaseTrainFormClass
         If ObjDO.CheckArticleUesedTimes("测试类") = 1 Then
             Dim trainfortest As New TrainForTest
             ' Here the train name is set only after the check passes.
-            g_CurrentTrainName = "水平测试"
+            g_CurrentTrainName = g_READTEST
             trainfortest.Show()
 
             Me.Dispose()

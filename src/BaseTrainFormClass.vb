@@ -24,7 +24,7 @@ Partial Public Class BaseTrainFormClass
             CBfont.Items.Add(m_fontsize(0))
             CBfont.SelectedIndex = 0
         End If
-        m_TrainCycle = 2.0
+        m_TrainCycle = g_TRAINCYCLE
         g_CurrentClassNum = 1
         SetIeContent()
 
@@ -34,7 +34,7 @@ Partial Public Class BaseTrainFormClass
         PicBTclose.Image = New Bitmap(GetEmbeddedResource("退出a.png"))
 
         ' A screen exactly 800 pixels wide or narrower gets the scaled 800x600 layout.
-        If CInt(Screen.PrimaryScreen.Bounds.Width) > 800 Then
+        If Screen.PrimaryScreen.Bounds.Width > 800 Then
             Me.BackgroundImage = m_bgimg1024
             Me.MinimumSize = New Size(1024, 768)
             Me.MaximumSize = Me.MinimumSize
@@ -81,7 +81,7 @@ Partial Public Class BaseTrainFormClass
         m_WordNum = g_CurrentLevel.wordsnum
         m_RowNum = g_CurrentLevel.rowsnum
 
-        m_TrainCycle = 2.0
+        m_TrainCycle = g_TRAINCYCLE
         stoptimer.Interval = m_EyeStop
         skiptimer.Interval = m_EyeJump
         ' Setting the index to the string length makes the first DisplayWords call load an
@@ -109,7 +109,7 @@ Partial Public Class BaseTrainFormClass
         Dim minusedtimes As Integer
         curcmd.Connection = g_Conn
 
-        If g_CurrentTrainName <> "水平测试" And g_UseMyArticleFlag = True Then
+        If g_CurrentTrainName <> g_READTEST And g_UseMyArticleFlag = True Then
             ' The user list moves on only after a non-blank article has been read to its end,
             ' wrapping to the first entry after the last.
             If m_ArticleString.Trim() <> "" And (m_IndexPo >= m_ArticleString.Length) Then
@@ -163,7 +163,7 @@ Partial Public Class BaseTrainFormClass
             End With
         End If
         curcmd.Dispose()
-        If g_CurrentTrainName <> "水平测试" And g_UseMyArticleFlag = True Then
+        If g_CurrentTrainName <> g_READTEST And g_UseMyArticleFlag = True Then
             If replacecrlf Then
                 result = result.Replace(vbCrLf, "")
             End If
@@ -217,19 +217,19 @@ Partial Public Class BaseTrainFormClass
         Dim namearray() As String
         '改变控件状态
         Select Case g_CurrentTrainName
-            Case "焦点移动"
+            Case g_FOCUSMOVE
                 namearray = FocusMoveClass
-            Case "视幅扩展"
+            Case g_EYESHOT
                 namearray = EyeShotClass
-            Case "速读实战"
+            Case g_WHOLEFEELING
                 namearray = WholeFeelingClass
-            Case "水平测试"
+            Case g_READTEST
                 namearray = ReadTestClass
         End Select
         ' Lesson numbers are 1-based and must stay between 1 and the lesson array length for the
         ' lookups below.
         g_CurrentClassNum += direct
-        If g_CurrentTrainName = "水平测试" Then
+        If g_CurrentTrainName = g_READTEST Then
             '状态标识控件显示说明
             LBstatus.Text = "帐号：" & g_UserID & "  级别：第" & g_CurrentLevel.level.ToString() & "级（" & g_CurrentLevel.speed.ToString() & "字/分钟）" _
                             & "  测试：" & namearray(g_CurrentClassNum - 1)
@@ -280,13 +280,13 @@ Partial Public Class BaseTrainFormClass
     Protected Sub SetIeContent()
         Dim namearray() As String
         Select Case g_CurrentTrainName
-            Case "焦点移动"
+            Case g_FOCUSMOVE
                 namearray = m_FocusMoveMht
-            Case "视幅扩展"
+            Case g_EYESHOT
                 namearray = m_EyeshotMht
-            Case "速读实战"
+            Case g_WHOLEFEELING
                 namearray = m_WholeFeelMht
-            Case "水平测试"
+            Case g_READTEST
                 namearray = m_TestMht
         End Select
         UCiexplorer1.UCieNavigateTo(namearray(g_CurrentClassNum - 1))
@@ -336,7 +336,7 @@ Partial Public Class BaseTrainFormClass
         skiptimer.Enabled = False
         stoptimer.Stop()
         stoptimer.Enabled = False
-        If g_CurrentTrainName = "水平测试" Then
+        If g_CurrentTrainName = g_READTEST Then
             showstring = "当前水平测试未完成，停止测试则本次测试成绩无效！" & vbCrLf & vbCrLf & "您确定停止本次测试吗？"
         Else
             showstring = "当前训练课程未完成，停止训练则本次成绩无效！" & vbCrLf & vbCrLf & "您确定停止本次训练吗？"
@@ -361,7 +361,7 @@ Now_stop_touch:
         ' Direction 0 keeps the current lesson and only refreshes the status text and button
         ' images.
         BackOrNextItem(0)
-        If g_CurrentTrainName = "水平测试" Then
+        If g_CurrentTrainName = g_READTEST Then
             m_ButtonText = "再测一次"
             PicBTstart.Image = New Bitmap(GetEmbeddedResource("再测一次a.png"))
         Else

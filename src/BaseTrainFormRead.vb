@@ -50,7 +50,7 @@ Public Class BaseTrainFormRead
             m_WordNum = g_CurrentLevel.wordsnum
             m_RowNum = g_CurrentLevel.rowsnum
             ' 速读实战的练习3、4（单行字数大于20时练习2也是）用高两级的参数，与课程安排中显示的一致
-            If g_CurrentTrainName = "速读实战" And (g_CurrentClassNum >= 3 Or (g_CurrentClassNum = 2 And g_CurrentLevel.wordsnum > 20)) And g_CurrentLevel.level <= 61 Then
+            If g_CurrentTrainName = g_WHOLEFEELING And (g_CurrentClassNum >= 3 Or (g_CurrentClassNum = 2 And g_CurrentLevel.wordsnum > 20)) And g_CurrentLevel.level <= 61 Then
                 Dim foundrows() As DataRow
                 foundrows = g_SpeedLevelTabel.Select("LevelID=" & (g_CurrentLevel.level + 2).ToString())
                 m_EyeStop = CInt(foundrows(0)("eyestop"))

@@ -25,13 +25,13 @@ Public Class ClassInfo
 
         ' Any other category name adds no items and leaves the panel empty.
         Select Case g_CurrentTrainName
-            Case "焦点移动"
+            Case g_FOCUSMOVE
                 DisplayFocusClassInfo()
-            Case "视幅扩展"
+            Case g_EYESHOT
                 DisplayEyeShotClassInfo()
-            Case "速读实战"
+            Case g_WHOLEFEELING
                 DisplayFeelingClassInfo()
-            Case "水平测试"
+            Case g_READTEST
                 DisplayReadTestClassInfo()
         End Select
     End Sub
@@ -60,7 +60,7 @@ Public Class ClassInfo
                 .ClassNumber = (i + 1)
                 .Content = "眼停时间：" & g_CurrentLevel.eyestop.ToString & "ms       眼跳时间：" & g_CurrentLevel.eyejump.ToString _
                 & "ms" & vbLf & vbCr & "单行字数：" & g_CurrentLevel.wordsnum.ToString & "个字       显示行数：" _
-                & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+                & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
                 & g_CurrentLevel.speed.ToString & "字/分"
 
                 Dim levelRows As DataRow()
@@ -74,7 +74,7 @@ Public Class ClassInfo
 
                             .Content = "眼停时间：" & levelRows(0).Item("EyeStop").ToString & "ms       眼跳时间：" & levelRows(0).Item("EyeJump").ToString _
                                 & "ms" & vbLf & vbCr & "单行字数：" & levelRows(0).Item("WordsNum").ToString & "个字       显示行数：" _
-                                & levelRows(0).Item("RowsNum").ToString & "行" & vbLf & vbCr & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+                                & levelRows(0).Item("RowsNum").ToString & "行" & vbLf & vbCr & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
                                 & levelRows(0).Item("Speed").ToString & "字/分"
                         End If
                 End Select
@@ -86,7 +86,7 @@ Public Class ClassInfo
     Private Sub DisplayFocusClassInfo000()
         Dim Content As String = "眼停时间：" & g_CurrentLevel.eyestop.ToString & "ms       眼跳时间：" & g_CurrentLevel.eyejump.ToString _
      & "ms" & vbLf & vbCr & "单行字数：" & g_CurrentLevel.wordsnum.ToString & "个字       显示行数：" _
-     & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+     & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
      & g_CurrentLevel.speed.ToString & "字/分"
 
         For i As Integer = 0 To FocusMoveClass.Length - 1
@@ -138,7 +138,7 @@ Public Class ClassInfo
                         & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr
                 End Select
 
-                .Content = Content & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+                .Content = Content & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
                 & g_CurrentLevel.speed.ToString & "字/分"
             End With
             Me.Panel1.Controls.Add(ucTrainItem)
@@ -176,7 +176,7 @@ Public Class ClassInfo
                         Content += "最少文字：" & SymbolMin.ToString & "个         最多文字：" & SymbolMax.ToString & "个" & vbLf & vbCr
                 End Select
 
-                .Content = Content & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+                .Content = Content & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
                 & g_CurrentLevel.speed.ToString & "字/分"
             End With
             Me.Panel1.Controls.Add(ucTrainItem)
@@ -202,7 +202,7 @@ Public Class ClassInfo
                 .ClassNumber = (i + 1)
                 .Content = "眼停时间：" & g_CurrentLevel.eyestop.ToString & "ms       眼跳时间：" & g_CurrentLevel.eyejump.ToString _
                 & "ms" & vbLf & vbCr & "单行字数：" & g_CurrentLevel.wordsnum.ToString & "个字       显示行数：" _
-                & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+                & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
                 & g_CurrentLevel.speed.ToString & "字/分"
                 Select Case i
                     Case 2, 3
@@ -211,7 +211,7 @@ Public Class ClassInfo
 
                             .Content = "眼停时间：" & levelRows(0).Item("EyeStop").ToString & "ms       眼跳时间：" & levelRows(0).Item("EyeJump").ToString _
                                 & "ms" & vbLf & vbCr & "单行字数：" & levelRows(0).Item("WordsNum").ToString & "个字       显示行数：" _
-                                & levelRows(0).Item("RowsNum").ToString & "行" & vbLf & vbCr & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+                                & levelRows(0).Item("RowsNum").ToString & "行" & vbLf & vbCr & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
                                 & levelRows(0).Item("Speed").ToString & "字/分"
                         End If
                 End Select
@@ -223,7 +223,7 @@ Public Class ClassInfo
 
                     .Content = "眼停时间：" & levelRows(0).Item("EyeStop").ToString & "ms       眼跳时间：" & levelRows(0).Item("EyeJump").ToString _
                         & "ms" & vbLf & vbCr & "单行字数：" & levelRows(0).Item("WordsNum").ToString & "个字       显示行数：" _
-                        & levelRows(0).Item("RowsNum").ToString & "行" & vbLf & vbCr & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+                        & levelRows(0).Item("RowsNum").ToString & "行" & vbLf & vbCr & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
                         & levelRows(0).Item("Speed").ToString & "字/分"
 
                 End If
@@ -243,7 +243,7 @@ Public Class ClassInfo
         ' loop.
         Dim Content As String = "眼停时间：" & g_CurrentLevel.eyestop.ToString & "ms       眼跳时间：" & g_CurrentLevel.eyejump.ToString _
         & "ms" & vbLf & vbCr & "单行字数：" & g_CurrentLevel.wordsnum.ToString & "个字       显示行数：" _
-        & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & (2.0F).ToString & "分钟       训练速度：" _
+        & g_CurrentLevel.rowsnum.ToString & "行" & vbLf & vbCr & "训练时间：" & g_TRAINCYCLE.ToString & "分钟       训练速度：" _
         & g_CurrentLevel.speed.ToString & "字/分"
 
         For i As Integer = 0 To ReadTestClass.Length - 1

@@ -144,7 +144,7 @@ Public Class DataOperator
         Dim newstr As String '要更新成的新值
         Dim arr() As String
         Select Case g_CurrentTrainName
-            Case "焦点移动"
+            Case g_FOCUSMOVE
                 If Not IsDBNull(row("FocusMoveCount")) AndAlso row("FocusMoveCount") <> "" Then
                     arr = Split(row("FocusMoveCount"), ",")
                     arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
@@ -157,7 +157,7 @@ Public Class DataOperator
                 End If
                 newstr = Join(arr, ",")
                 cmd.CommandText = "UPDATE TrainDetail set FocusMoveCount=@newstr where UserID=@userid"
-            Case "视幅扩展"
+            Case g_EYESHOT
                 If Not IsDBNull(row("EyeShotCount")) AndAlso row("EyeShotCount") <> "" Then
                     arr = Split(row("EyeShotCount"), ",")
                     arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
@@ -170,7 +170,7 @@ Public Class DataOperator
                 End If
                 newstr = Join(arr, ",")
                 cmd.CommandText = "UPDATE TrainDetail set EyeShotCount=@newstr where UserID=@userid"
-            Case "速读实战"
+            Case g_WHOLEFEELING
                 If Not IsDBNull(row("WholeFeelCount")) AndAlso row("WholeFeelCount") <> "" Then
                     arr = Split(row("WholeFeelCount"), ",")
                     arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
@@ -183,7 +183,7 @@ Public Class DataOperator
                 End If
                 newstr = Join(arr, ",")
                 cmd.CommandText = "UPDATE TrainDetail set WholeFeelCount=@newstr where UserID=@userid"
-            Case "水平测试"
+            Case g_READTEST
                 If Not IsDBNull(row("ReadTestCount")) AndAlso row("ReadTestCount") <> "" Then
                     arr = Split(row("ReadTestCount"), ",")
                     arr(classnum - 1) = (CType(arr(classnum - 1), Integer) + 1).ToString
@@ -395,8 +395,8 @@ Public Class DataOperator
             cmd.CommandText = "select count(*) from TestResult where UserID=@userid"
             Dim testnum As Integer '水平测试总次数
             testnum = cmd.ExecuteScalar
-            If testnum < 5 Then
-                g_SystemMsg = "必须完成至少" & 5.ToString & "次水平测试后，您的训练结果才具有上传的价值！" & vbCrLf & vbCrLf & "您目前仅完成了" & testnum.ToString & "次！"
+            If testnum < g_MUSTTESTNUM Then
+                g_SystemMsg = "必须完成至少" & g_MUSTTESTNUM.ToString & "次水平测试后，您的训练结果才具有上传的价值！" & vbCrLf & vbCrLf & "您目前仅完成了" & testnum.ToString & "次！"
                 Return Nothing
             End If
 
@@ -426,7 +426,7 @@ Public Class DataOperator
             ws.Dispose()
         End Try
         Dim t2 As Long = (Now.Ticks() - t1) \ (10 ^ 7)
-        If cds Is Nothing Then g_SystemMsg = "与我公司服务器交换数据失败！ 超时" & CType(t2 \ 60, Long).ToString & "分" & CType(t2 Mod 60, Long).ToString & "秒。可能是您的网络速度过慢造成的，请您稍后再试！"
+        If cds Is Nothing Then g_SystemMsg = "与我公司服务器交换数据失败！ 超时" & (t2 \ 60).ToString & "分" & (t2 Mod 60).ToString & "秒。可能是您的网络速度过慢造成的，请您稍后再试！"
         Return cds
     End Function
 #End Region
@@ -467,7 +467,6 @@ Public Class DataOperator
             Dim rows() As DataRow, sql As String
             '将服务器上相应的速度级别更新到客户端
             rows = g_SpeedLevelTabel.Select("LevelID=" & newlevel.ToString)
-            Dim dp As New DataProtection
 
             cmd2.CommandText = "delete * from SpeedLevel where UserID=@userid"
             cmd2.Parameters.AddWithValue("@userid", g_UserID)
@@ -522,7 +521,6 @@ Public Class DataOperator
                 End With
             End If
 
-            Dim dp3 As New DataProtection
             Dim dr As DataRow
             '将服务器上的文章更新到客户端
             For Each dr In articleds.Tables("TestArticle").Rows
@@ -609,8 +607,8 @@ Public Class DataOperator
 
             tran.Commit()
 
-            If g_CurrentLevel.level = 63 And newlevel = 63 Then
-                g_SystemMsg = "祝贺您！" & vbCrLf & vbCrLf & "您目前的训练已经到达最高速度级别－－" & 63.ToString & "级，系统无法再提高您的训练级别，但您仍然可以继续训练，以巩固训练成果！" & vbCrLf & vbCrLf & "您的训练结果已上传，新的课程资料已下载！"
+            If g_CurrentLevel.level = g_MaxSpeedLevel And newlevel = g_MaxSpeedLevel Then
+                g_SystemMsg = "祝贺您！" & vbCrLf & vbCrLf & "您目前的训练已经到达最高速度级别－－" & g_MaxSpeedLevel.ToString & "级，系统无法再提高您的训练级别，但您仍然可以继续训练，以巩固训练成果！" & vbCrLf & vbCrLf & "您的训练结果已上传，新的课程资料已下载！"
             Else
                 g_SystemMsg = "经过服务器专家系统的分析，您的速度级别将增加 " & (newlevel - g_CurrentLevel.level).ToString & " 级。您下一阶段训练的速度级别为：" & newlevel.ToString & vbCrLf & vbCrLf & "您的训练结果已上传，新的课程资料已下载！" & vbCrLf & vbCrLf & "您可以通过我公司网站的‘学员登录’进入‘我的控制台’查看自己的训练数据。"
                 '更新全局变量
@@ -686,8 +684,8 @@ Public Class DataOperator
                 ws.Timeout = g_ServerTimeOut
                 '在客户端数据库中读取客户机保存的测试结果和训练明细，上传到服务器后将其删除（上传失败时不删除）
                 testnum = .ExecuteScalar
-                If testnum < 5 Then
-                    MessageBox.Show("必须完成至少" & 5.ToString & "次水平测试后，您的训练结果才具有上传的价值！" & vbCrLf & vbCrLf & "您目前仅完成了" & testnum.ToString & "次！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                If testnum < g_MUSTTESTNUM Then
+                    MessageBox.Show("必须完成至少" & g_MUSTTESTNUM.ToString & "次水平测试后，您的训练结果才具有上传的价值！" & vbCrLf & vbCrLf & "您目前仅完成了" & testnum.ToString & "次！", "温馨提示", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Return -100
                 Else
                     testtable = ds.Tables.Add("TestResult")
@@ -850,7 +848,6 @@ Public Class DataOperator
                                 cmd.ExecuteNonQuery()
                                 System.Net.ServicePointManager.Expect100Continue = False
                                 ds = ws.DownLoadArticle(userid, "", "", "", dictid)
-                                Dim dp3 As New DataProtection
                                 Dim dr As DataRow
                                 '将服务器上的文章更新到客户端
                                 For Each dr In ds.Tables("TestArticle").Rows
@@ -899,12 +896,12 @@ Public Class DataOperator
                                 tran.Commit()
 
                                 tt = (Now.Ticks() - t1) \ (10 ^ 7)
-                                Return "课件下载完成！相关训练数据已下载到本地（下载时间" & CType(tt \ 60, Long).ToString & "分" & CType(tt Mod 60, Long).ToString & "秒），您可以开始训练了！"
+                                Return "课件下载完成！相关训练数据已下载到本地（下载时间" & (tt \ 60).ToString & "分" & (tt Mod 60).ToString & "秒），您可以开始训练了！"
 
                             Catch ex As Exception
                                 tran.Rollback()
                                 tt = (Now.Ticks() - t1) \ (10 ^ 7)
-                                Return "操作失败！超时" & CType(tt \ 60, Long).ToString & "分" & CType(tt Mod 60, Long).ToString & "秒" & vbCrLf & vbCrLf & "系统无法完成""核对/更新帐号""的操作，可能是您的网络速度过慢造成的，请您稍后再试！"
+                                Return "操作失败！超时" & (tt \ 60).ToString & "分" & (tt Mod 60).ToString & "秒" & vbCrLf & vbCrLf & "系统无法完成""核对/更新帐号""的操作，可能是您的网络速度过慢造成的，请您稍后再试！"
                             End Try
 
                         Case 1
@@ -1022,7 +1019,6 @@ Public Class DataOperator
     Public Sub SetSpeedLevel()
         Dim cmd As New OleDbCommand("select * from SpeedLevel where UserID=@userid", g_Conn)
         cmd.Parameters.AddWithValue("@userid", g_UserID)
-        Dim dp As New DataProtection
         Dim dr As OleDbDataReader
         Try
             dr = cmd.ExecuteReader

@@ -31,9 +31,8 @@ Partial Public Class ReadMainForm
 
     Private Sub ReadMainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim rec As Rectangle = Screen.PrimaryScreen.Bounds
         ' A screen exactly 800 pixels wide gets the 800×600 layout.
-        If rec.Width > 800 Then
+        If Screen.PrimaryScreen.Bounds.Width > 800 Then
             Me.BackgroundImage = bgimg1024
             Me.MinimumSize = New System.Drawing.Size(1024, 768)
             ' Setting the maximum equal to the minimum pins the form to a single size. Load then
@@ -107,9 +106,8 @@ Partial Public Class ReadMainForm
 
         bgimg1024 = New System.Drawing.Bitmap(GetEmbeddedResource(g_BgReadMainForm(m_BgCycleIndex)))
 
-        Dim rec As Rectangle = Screen.PrimaryScreen.Bounds
         ' The width test is repeated here so that a new background matches the layout Load picked.
-        If rec.Width > 800 Then
+        If Screen.PrimaryScreen.Bounds.Width > 800 Then
             Me.BackgroundImage = bgimg1024
         Else
             bgimg800 = New System.Drawing.Bitmap(800, 600)

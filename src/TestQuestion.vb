@@ -101,7 +101,7 @@ Public Class TestQuestion
             ' 成绩为答对题数的百分比
             Dim tmpScore As Single = m_RightNum * 100 / (m_TotalTestNum1 + m_TotalTestNum2)
             Dim tmpDO As New DataOperator
-            tmpDO.SaveTestResult("水平测试", tmpScore)
+            tmpDO.SaveTestResult(g_READTEST, tmpScore)
             MessageBox.Show("本次水平测试共 " & (m_TotalTestNum1 + m_TotalTestNum2).ToString & " 题，答对 " & m_RightNum.ToString & " 题，成绩：" & tmpScore.ToString("0.#") & " 分。", "测试成绩", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If

@@ -448,10 +448,7 @@ Public Class TrainForEyeShot
     ''' </summary>
     Private Function DoWithArticleStr() As String
         Dim ss As String
-        Dim Str As String = "。，！？"
-        Dim Str2() As Char
-        Str2 = Str.ToCharArray
-        m_IndexPo = m_ArticleString.IndexOfAny(Str2, m_IndexPo)
+        m_IndexPo = m_ArticleString.IndexOfAny("。，！？".ToCharArray, m_IndexPo)
         ss = Mid(m_ArticleString, m_IndexPo + 2, TableSize ^ 2)
         m_IndexPo = CInt(m_IndexPo + TableSize ^ 2)
         Return ss

@@ -137,7 +137,7 @@ Public Class TrainForTest
         Dim mydata As New DataOperator
         Dim testnum As Integer
         testnum = mydata.GetValidTestNum
-        If testnum >= 5 Then
+        If testnum >= g_MUSTTESTNUM Then
             If MessageBox.Show("您已经进行了 " & testnum.ToString & " 次有效的水平测试，可以进行""上传更新""，获取新的训练课件了。" & vbCrLf & vbCrLf & "您要继续进行水平测试吗？", "温馨提示", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
                 Return False
             End If

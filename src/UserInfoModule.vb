@@ -123,8 +123,7 @@ Module UserInfoModule
     Public Function GetEmbeddedResource(ByVal strname As String) As Stream
         Dim assem As System.Reflection.Assembly = _
             System.Reflection.Assembly.GetExecutingAssembly()
-        Dim str As Stream = assem.GetManifestResourceStream("Training." + strname)
-        Return str
+        Return assem.GetManifestResourceStream("Training." + strname)
     End Function
 
     ''' <summary>

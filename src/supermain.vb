@@ -28,8 +28,7 @@ Partial Public Class supermain
         LBstatus.Text = "帐号：" & g_UserID & "  级别：第" & g_CurrentLevel.level.ToString() & _
         "级（" & g_CurrentLevel.speed.ToString() & "字/分钟）  训练课程： 超级记忆训练－" & m_MemoryTrainName(m_CurMemoryTrain)
 
-        Dim rec As Rectangle = Screen.PrimaryScreen.Bounds
-        If rec.Width > 800 Then
+        If Screen.PrimaryScreen.Bounds.Width > 800 Then
             Me.BackgroundImage = bgimg1024
             Me.MinimumSize = New System.Drawing.Size(1024, 768)
             MaximumSize = MinimumSize

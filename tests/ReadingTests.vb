@@ -144,7 +144,7 @@ Public Class ReadingTests
         Assert.Contains("第 2 题", msgs(0))
         Assert.Equal(0, q.m_TestedNum1)
         Assert.True(q.PNpart1.Controls(0).Enabled)
-        Assert.Equal(0, CInt(New DataOperator().GetValidTestNum()))
+        Assert.Equal(0, New DataOperator().GetValidTestNum())
         TestEnv.Ui(Sub() q.Dispose())
     End Sub
 End Class
