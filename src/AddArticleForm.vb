@@ -53,7 +53,7 @@ Public Class AddArticleForm
     Dim curRowArr() As DataRow
     ' The filter is built from the numeric ID. The selected value must match a row in
     ' m_ItemInfoTable, or curRowArr(0) fails.
-    curRowArr = m_ItemInfoTable.Select("ID=" & LBitem.SelectedValue.ToString & "")
+    curRowArr = m_ItemInfoTable.Select("ID=" & LBitem.SelectedValue.ToString)
 
     m_SelectItemID = curRowArr(0).Item("ID")
     ' Setting these texts raises ItemInfoChanged, which enables BTsave and disables BTdelete. The

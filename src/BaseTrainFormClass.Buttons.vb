@@ -173,7 +173,6 @@ Partial Public Class BaseTrainFormClass
                 Next
             End If
         End If
-        '在port这个demo中,强制将帐号中添加文章的页面的文章个数限制为2个，如果文章>2,则把第三个以后的数据全部删除。鉴于添加文章的ui还没有敲入，故暂时如此修改。
 
         m_SetMyArticleFlag = True
         ' The flag is raised before DataSource is bound, because binding changes the selected item
@@ -195,8 +194,7 @@ Partial Public Class BaseTrainFormClass
                 g_UseMyArticleID = CBmyarticlelist.SelectedValue
             End If
         Else
-            ' 0 converts to False.
-            CBmyarticle.Checked = 0
+            CBmyarticle.Checked = False
             CBmyarticlelist.Enabled = False
         End If
     End Sub

@@ -408,7 +408,7 @@ Partial Public Class BaseTrainFormClass
 
         ' Any mouse movement restarts this form's sync timer, so a sync stopped by clicking the
         ' audio list resumes once the mouse moves over the form.
-        If Not (Timer1.Enabled) Then
+        If Not Timer1.Enabled Then
             Timer1.Enabled = True
             Timer1.Start()
         End If

@@ -296,7 +296,7 @@ Public Class TrainForEyeShot
                 'From up to below
                 Y1 = Y + arrowHeight * (1 + Math.Tan(myRadians) * 4 / 3)
                 mydeltaL = arrowHeight * (4 / (3 * Math.Cos(myRadians)) - 1)
-                myRadians = (PI / 2 + myRadians)
+                myRadians = PI / 2 + myRadians
                 DrawRotateImage(gr, arrowbmp, X - arrowWidth * Math.Cos(myRadians) / 2, Y1 + arrowWidth * Math.Sin(myRadians) / 2, myRadians, mydeltaL)
                 myRadians = PI / 4 - Math.Atan(4 / 3) / 2
                 Y1 = Y + arrowHeight * 2
@@ -324,7 +324,7 @@ Public Class TrainForEyeShot
                 DrawRotateImage(gr, arrowbmp, X, Y1 - arrowWidth / 2, PI * 3 / 2, mydeltaL)
                 Y1 = Y + arrowHeight * (1 - Math.Tan(myRadians) * 4 / 3)
                 mydeltaL = arrowHeight * (4 / (3 * Math.Cos(myRadians)) - 1)
-                myRadians = (PI / 2 + myRadians)
+                myRadians = PI / 2 + myRadians
                 DrawRotateImage(gr, arrowbmp, X - arrowWidth * Math.Cos(myRadians) / 2, Y1 - arrowWidth * Math.Sin(myRadians) / 2, PI + myRadians, mydeltaL)
                 myRadians = PI / 4 - Math.Atan(4 / 3) / 2
                 Y1 = Y
@@ -616,7 +616,7 @@ Public Class TrainForEyeShot
         ' the peak width. For SymbolMin 1 and SymbolMax 7 the widths are 1, 3, 5, 5, 3, 1, then a
         ' new pass begins.
         If m_SymbolForward AndAlso m_SymbolExpressNum >= (SymbolMax - SymbolMin) / m_SymbolDeltaPerRow Then
-            m_SymbolForward = Not (m_SymbolForward)
+            m_SymbolForward = Not m_SymbolForward
             m_SymbolExpressNum = m_SymbolExpressNum + 1
         End If
         ' Setting 0 marks the end of a pass. The next call checks the remaining loop count and may
@@ -663,7 +663,7 @@ Public Class TrainForEyeShot
             m_IndexPo = m_IndexPo + SymbolMin + (m_SymbolExpressNum - 1) * m_SymbolDeltaPerRow
         Next
         If m_SymbolForward AndAlso m_SymbolExpressNum >= (SymbolMax - SymbolMin) / m_SymbolDeltaPerRow Then
-            m_SymbolForward = Not (m_SymbolForward)
+            m_SymbolForward = Not m_SymbolForward
             m_SymbolExpressNum = m_SymbolExpressNum + 1
         End If
         If m_SymbolForward = False AndAlso m_SymbolExpressNum = 1 Then

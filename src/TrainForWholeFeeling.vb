@@ -9,7 +9,7 @@ Public Class TrainForWholeFeeling
         ' 300+200 ms gives 600 flashes. A zero sum throws.
         m_TotalFlashTimes = (m_TrainCycle * 60000) \ (g_CurrentLevel.eyejump + g_CurrentLevel.eyestop)
         m_TotalLoopTimesForPerTrain = m_TotalFlashTimes
-        LBstatus.Text = "帐号：" + g_UserID + "  级别：第" + g_CurrentLevel.level.ToString + "级（" + g_CurrentLevel.speed.ToString + "字/分钟）" + "  训练：" + "练习" + g_CurrentClassNum.ToString + " " + WholeFeelingClass(g_CurrentClassNum - 1)
+        LBstatus.Text = "帐号：" + g_UserID + "  级别：第" + g_CurrentLevel.level.ToString + "级（" + g_CurrentLevel.speed.ToString + "字/分钟）" + "  训练：练习" + g_CurrentClassNum.ToString + " " + WholeFeelingClass(g_CurrentClassNum - 1)
         RTBwords.Text = ""
         MenuItem20.Enabled = False
     End Sub

@@ -195,8 +195,8 @@ Module UserInfoModule
                 tmpErrMsg = "致命错误。若重新安装后仍然无法运行，请与慧读星联系。"
             End If
             g_Conn.Dispose()
-            Application.[Exit]()
-            MessageBox.Show("系统严重错误，无法启动训练系统！请重新安装本软件！" + vbCrLf + vbCrLf + "错误信息：" + tmpErrMsg, "系统启动出错", MessageBoxButtons.OK, MessageBoxIcon.[Error], MessageBoxDefaultButton.Button1)
+            Application.Exit()
+            MessageBox.Show("系统严重错误，无法启动训练系统！请重新安装本软件！" + vbCrLf + vbCrLf + "错误信息：" + tmpErrMsg, "系统启动出错", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
     ''' <summary>
@@ -434,7 +434,7 @@ Module UserInfoModule
         Catch ex As Exception
             MessageBox.Show("无法自动运行您的浏览器软件（IE）！" + vbCrLf + vbCrLf + _
                 "请打开浏览器（IE），到我公司网站申请注册新用户。" + vbCrLf + vbCrLf + _
-                "网站地址：" + Training.g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
+                "网站地址：" + g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
                 MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -446,7 +446,7 @@ Module UserInfoModule
         Catch ex As Exception
             MessageBox.Show("QQ咨询需要启动浏览器IE,启动IE失败！" + vbCrLf + vbCrLf + _
                     "请打开浏览器（IE），访问我公司网站。" + vbCrLf + vbCrLf + _
-                    "网站地址：" + Training.g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
+                    "网站地址：" + g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
                     MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -459,7 +459,7 @@ Module UserInfoModule
         Catch ex As Exception
             MessageBox.Show("QQ咨询需要启动浏览器IE,启动IE失败！" + vbCrLf + vbCrLf + _
                     "请打开浏览器（IE），访问我公司网站。" + vbCrLf + vbCrLf + _
-                    "网站地址：" + Training.g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
+                    "网站地址：" + g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
                     MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -472,7 +472,7 @@ Module UserInfoModule
         Catch ex As Exception
             MessageBox.Show("QQ咨询需要启动浏览器IE,启动IE失败！" + vbCrLf + vbCrLf + _
                     "请打开浏览器（IE），访问我公司网站。" + vbCrLf + vbCrLf + _
-                    "网站地址：" + Training.g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
+                    "网站地址：" + g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
                     MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -485,7 +485,7 @@ Module UserInfoModule
         Catch ex As Exception
             MessageBox.Show("QQ咨询需要启动浏览器IE,启动IE失败！" + vbCrLf + vbCrLf + _
                     "请打开浏览器（IE），访问我公司网站。" + vbCrLf + vbCrLf + _
-                    "网站地址：" + Training.g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
+                    "网站地址：" + g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
                     MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -498,7 +498,7 @@ Module UserInfoModule
         Catch ex As Exception
             MessageBox.Show("QQ咨询需要启动浏览器IE,启动IE失败！" + vbCrLf + vbCrLf + _
                     "请打开浏览器（IE），访问我公司网站。" + vbCrLf + vbCrLf + _
-                    "网站地址：" + Training.g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
+                    "网站地址：" + g_HttpWebSite, "温馨提示", MessageBoxButtons.OK, _
                     MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
