@@ -3,8 +3,6 @@
 ''' driven through the forms' buttons; NetForm is answered with OK and message boxes are captured.
 ''' </summary>
 Public Class AccountTests
-    ' The test project also sees the framework's System.Data.OleDb, so the stand-in's command is
-    ' reached through g_Conn's assembly.
     ''' <summary>Runs the action with NetForm answered by its OK button; returns the message box texts.</summary>
     Private Shared Function Drive(ByVal action As Action) As List(Of String)
         Return TestEnv.CaptureMessages(Sub()
@@ -35,7 +33,7 @@ Public Class AccountTests
         Return frm
     End Function
 
-    ''' <summary>Fresh local data; the server holds the account and one article of each kind (IDs base+1..3).</summary>
+    ''' <summary>Fresh local data; the server holds the account and one article of each kind (IDs 11 to 13).</summary>
     Private Shared Sub NewAccount(ByVal userid As String, ByVal isPaid As Integer, ByVal level As Integer)
         TestEnv.Ui(Sub()
                        TestEnv.FreshDatabase()

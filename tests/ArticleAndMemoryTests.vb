@@ -7,7 +7,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class ArticleAndMemoryTests
 
-    ''' <summary>Each tick hands the topmost visible form to act; message boxes are recorded in msgs and closed.</summary>
+    ''' <summary>Each tick hands the last opened form, when visible, to act; message boxes are recorded in msgs and closed.</summary>
     Private Shared Function Answer(ByVal act As Action(Of Form), ByVal msgs As List(Of String)) As System.Windows.Forms.Timer
         Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
@@ -100,11 +100,7 @@ Public Class ArticleAndMemoryTests
                        TestEnv.FreshDatabase()
                        g_UserID = "DEMO15"
                        For i = 1 To 2
-                           Dim cmd As Object = Activator.CreateInstance(g_Conn.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"), "insert into UserArticle(UserID,Title,Content,Flag) values(?,?,?,0)", g_Conn)
-                           cmd.Parameters.Add("?", g_UserID)
-                           cmd.Parameters.Add("?", "t" & i)
-                           cmd.Parameters.Add("?", "c" & i)
-                           cmd.ExecuteNonQuery()
+                           TestEnv.Sql("insert into UserArticle(UserID,Title,Content,Flag) values(?,?,?,0)", g_UserID, "t" & i, "c" & i)
                        Next
                        fm = New AddArticleForm
                        fm.Show()

@@ -3,8 +3,6 @@
 ''' DataOperator as the forms call it, each test on a fresh data file.
 ''' </summary>
 Public Class DatabaseTests
-    ' The test project also sees the framework's System.Data.OleDb, so the stand-in's command is
-    ' reached through g_Conn's assembly.
     Private Shared Sub NewUser(ByVal userid As String)
         TestEnv.FreshDatabase()
         g_UserID = userid

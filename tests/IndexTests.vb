@@ -33,7 +33,7 @@ Public Class IndexTests
     End Sub
 
     <Fact>
-    Public Sub WebsiteMenuItemSendsItsAddressToANewWindow()
+    Public Sub WebLinkMenuItemsSendTheirAddressesToNewWindows()
         TestEnv.Ui(Sub()
                        TestEnv.StartProgram()
                        g_IndexForm.MenuItem4.PerformClick()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Background music: the index window plays the songs folder through MusicPlayer (the jintpm.dll
+''' Background music: the index window plays the songs folder through MusicPlayer (on the jintpm.dll
 ''' stand-in), Timer1 moves on when a song ends, the menu pauses it and the training screen sets
 ''' the volume.
 ''' </summary>

@@ -119,7 +119,8 @@ Public Module TestEnv
         Assert.True(WaitFor(Function() g_IndexForm IsNot Nothing AndAlso g_IndexForm.Visible AndAlso tForm.IsDisposed))
     End Sub
 
-    ''' <summary>Runs SQL on g_Conn with the values bound by position (through Training's own OleDb stand-in).</summary>
+    ''' <summary>Runs SQL on g_Conn with the values bound by position, through Training's own OleDb stand-in: the test
+    ''' project also sees the framework's System.Data.OleDb, so the command type comes from g_Conn's assembly.</summary>
     Public Function Sql(ByVal text As String, ByVal ParamArray values() As Object) As Object
         Dim cmd As Object = Activator.CreateInstance(g_Conn.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"), text, g_Conn)
         For Each v In values

@@ -6,7 +6,7 @@
 ' 数据：一个XML DataSet文件（第二个参数，默认为exe旁的SpeedReadServer.xml），每次请求时重新读取，改动后写回。
 ' 表Account、Article、Question由测试写入；收到的TestResult、TrainDetail和SelfArticle也保存在其中。
 ' 表Sent记录已发给各帐号的文章ID：DownLoadArticle重发全部并重新记录，ReceiveUpLoadData只发未发过的。
-' 密码和级别数据按DataProtection.DataEncryptor的结果原样保存和比较。IsPaid默认为0，替身自己从不设置它。
+' 密码和级别数据按DataProtection.DataEncryptor的结果原样保存和比较。IsPaid缺省时补为0，替身从不改为其它值。
 Imports System.IO
 Imports System.Net
 Imports System.Text

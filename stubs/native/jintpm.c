@@ -7,12 +7,11 @@
  * (Training.exe.config) point the three DLL names at it.
  * No sound is made. A track counts as played out once its playing time, pauses left out,
  * reaches its length estimated from the file size at 16,000 bytes a second.
- * Strings arrive as UTF-8 char*, VB Long is int64, a Boolean return is a 4-byte int.
+ * Strings arrive as UTF-8 char*, and a Boolean return is a 4-byte int.
  */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <libgen.h>
-#include <stdint.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
